@@ -10,14 +10,22 @@ if [ -n "$need" ]; then
     apt-get update -qq
     DEBIAN_FRONTEND=noninteractive apt-get install -y -qq $need >/dev/null
 fi
-dotnet build tests/LormeRex.Tests/LormeRex.Tests.vbproj -c Release -nologo -v q
+# LRX_ARTIFACTS=folder builds into that folder instead of bin/ and obj/ (parallel work trees).
+out=tests/LormeRex.Tests/bin/Release/net48
+if [ -n "${LRX_ARTIFACTS:-}" ]; then
+    dotnet build tests/LormeRex.Tests/LormeRex.Tests.vbproj -c Release -nologo -v q --artifacts-path "$LRX_ARTIFACTS"
+    out="$LRX_ARTIFACTS/bin/LormeRex.Tests/release"
+else
+    dotnet build tests/LormeRex.Tests/LormeRex.Tests.vbproj -c Release -nologo -v q
+fi
 packages=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')
 runner="$packages/xunit.runner.console/2.9.3/tools/net452/xunit.console.exe"
-rm -f TestResults.xml
+results="${LRX_ARTIFACTS:-.}/TestResults.xml"
+rm -f "$results"
 status=0
 MONO_IOMAP=all xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" \
-    tests/LormeRex.Tests/bin/Release/net48/LormeRex.Tests.dll -noshadow -parallel none -xml TestResults.xml || status=$?
-passed=$(grep -o 'passed="[0-9]*"' TestResults.xml | head -1 | grep -o '[0-9]*' || echo 0)
-failed=$(grep -o 'failed="[0-9]*"' TestResults.xml | head -1 | grep -o '[0-9]*' || echo 0)
+    "$out/LormeRex.Tests.dll" -noshadow -parallel none -xml "$results" "$@" || status=$?
+passed=$(grep -o 'passed="[0-9]*"' "$results" | head -1 | grep -o '[0-9]*' || echo 0)
+failed=$(grep -o 'failed="[0-9]*"' "$results" | head -1 | grep -o '[0-9]*' || echo 0)
 echo "$passed passed, $failed failed"
 exit $status

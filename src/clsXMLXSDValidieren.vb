@@ -377,11 +377,7 @@ Public Class clsXMLXSDValidieren
             iname = thenode.Name
 
             If iname.ToLower = "xml" Then
-                If Not IsNothing(thenode.Attributes) Then
-                    If Not IsNothing(thenode.Attributes.Item("encoding")) Then
-                        iencoding = thenode.Attributes("encoding").Value
-                    End If
-                End If
+                iencoding = CType(thenode, XmlDeclaration).Encoding
 
                 ' The namespace comes from whatever node directly follows the declaration,
                 ' which is the root element only when nothing else stands between them.
