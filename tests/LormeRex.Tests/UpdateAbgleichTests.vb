@@ -1,7 +1,6 @@
 ''' <summary>
 ''' The comparison of the online Prüfbuch update (behind the licence check), on a database the test
-''' fills and a server set built from it.
-''' WriteUpdatePruefbuchServerClient is not tested here: it needs the form frmLokalWebUpdate.
+''' fills and a server set built from it, the writing of its result, and the form that runs the update.
 ''' </summary>
 Public Class UpdateAbgleichTests
 
@@ -37,22 +36,9 @@ Public Class UpdateAbgleichTests
     Public Sub AbgleichFlagsNewChangedInactiveAndDroppedBooksAndRows()
         Dim db As New TestDb()
         Dim dsServer As DataSet = Vorbereiten(db)
-        Dim buecher As DataTable = dsServer.Tables("staPruefbuch")
-        Dim daten As DataTable = dsServer.Tables("staPruefbuchDaten")
         ' Detail rows are named by their Prüfgut, as their ids are random.
-        Dim namen = daten.Rows.Cast(Of DataRow).ToDictionary(Function(r) CStr(r("IDPruefbuchDaten")), Function(r) CStr(r("Pruefgut")))
-
-        buecher.Select("IDPruefbuch = 'B_CHG'")(0)("Bezeichnung") = "Buch neu benannt"
-        buecher.Select("IDPruefbuch = 'B_INA'")(0)("nAktiv") = True
-        buecher.Rows.Remove(buecher.Select("IDPruefbuch = 'B_DEL'")(0))
-        Dim rowBuch As DataRow = buecher.NewRow()
-        rowBuch("IDPruefbuch") = "B_NEU" : rowBuch("Bezeichnung") = "Buch neu" : rowBuch("nAktiv") = False
-        buecher.Rows.Add(rowBuch)
-        daten.Select("Pruefgut = 'Fenster'")(0)("Pruefart") = "Funktionsprüfung"
-        daten.Rows.Remove(daten.Select("Pruefgut = 'Dach'")(0))
-        Dim rowDaten As DataRow = daten.NewRow()
-        rowDaten("IDPruefbuchDaten") = "D_NEU" : rowDaten("IDPruefbuch") = "B_NEU" : rowDaten("Pruefgut") = "Boden"
-        daten.Rows.Add(rowDaten)
+        Dim namen = dsServer.Tables("staPruefbuchDaten").Rows.Cast(Of DataRow).ToDictionary(Function(r) CStr(r("IDPruefbuchDaten")), Function(r) CStr(r("Pruefgut")))
+        Aendern(dsServer)
 
         Dim dsOut As New DataSet
         Assert.Equal("YES", LormeRex.MakePruefbuchServerClientAbgleich(dsOut, dsServer))
@@ -64,6 +50,23 @@ Public Class UpdateAbgleichTests
         Assert.Equal(db.Query(False, "SELECT * FROM staPruefbuchDaten").Columns.Count + 3, dsOut.Tables("staPruefbuchDaten").Columns.Count)
     End Sub
 
+    ''' <summary>A changed, an inactive, a dropped and a new book, a changed, a dropped and a new row.</summary>
+    Private Shared Sub Aendern(ByVal dsServer As DataSet)
+        Dim buecher As DataTable = dsServer.Tables("staPruefbuch")
+        Dim daten As DataTable = dsServer.Tables("staPruefbuchDaten")
+        buecher.Select("IDPruefbuch = 'B_CHG'")(0)("Bezeichnung") = "Buch neu benannt"
+        buecher.Select("IDPruefbuch = 'B_INA'")(0)("nAktiv") = True
+        buecher.Rows.Remove(buecher.Select("IDPruefbuch = 'B_DEL'")(0))
+        Dim rowBuch As DataRow = buecher.NewRow()
+        rowBuch("IDPruefbuch") = "B_NEU" : rowBuch("Bezeichnung") = "Buch neu" : rowBuch("nAktiv") = False
+        buecher.Rows.Add(rowBuch)
+        daten.Select("Pruefgut = 'Fenster'")(0)("Pruefart") = "Funktionsprüfung"
+        daten.Rows.Remove(daten.Select("Pruefgut = 'Dach'")(0))
+        Dim rowDaten As DataRow = daten.NewRow()
+        rowDaten("IDPruefbuchDaten") = "D_NEU" : rowDaten("IDPruefbuch") = "B_NEU" : rowDaten("Pruefgut") = "Boden"
+        daten.Rows.Add(rowDaten)
+    End Sub
+
     <Fact>
     Public Sub AbgleichOfAnIdenticalServerSetAnswersNo()
         Dim db As New TestDb()
@@ -71,6 +74,46 @@ Public Class UpdateAbgleichTests
         Assert.Equal("NO", LormeRex.MakePruefbuchServerClientAbgleich(dsOut, Vorbereiten(db)))
         Assert.Equal(0, dsOut.Tables("staPruefbuch").Rows.Count)
         Assert.Equal(0, dsOut.Tables("staPruefbuchDaten").Rows.Count)
+    End Sub
+
+    ''' <summary>The rows of a table as text, sorted, for comparing a server table with a local one.</summary>
+    Private Shared Function Inhalt(ByVal dt As DataTable) As String()
+        Return dt.Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", dt.Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName & "=" & r(c).ToString()))).OrderBy(Function(s) s).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub WriteOfTheAbgleichLeavesTheLocalTablesEqualToTheServers()
+        Dim db As New TestDb()
+        Dim dsServer As DataSet = Vorbereiten(db)
+        Aendern(dsServer)
+        Dim dsOut As New DataSet
+        LormeRex.MakePruefbuchServerClientAbgleich(dsOut, dsServer)
+
+        Using w As New DialogWaechter(), f As New LormeRex.frmLokalWebUpdate(), bgw As New ComponentModel.BackgroundWorker With {.WorkerReportsProgress = True}
+            LormeRex.WriteUpdatePruefbuchServerClient(dsOut, f, bgw)
+            Assert.Empty(w.Meldungen)
+        End Using
+
+        For Each dtServer As DataTable In dsServer.Tables
+            Assert.Equal(Inhalt(dtServer), Inhalt(db.Query(False, "SELECT * FROM " & dtServer.TableName)))
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub FormWithAutoupdateRunsToItsEndAndLogsTheLicenceRefusal()
+        Dim db As New TestDb()
+        LormeRex.strSYSAppLizenzkey = "KEY"
+        Using w As New DialogWaechter(), f As New LormeRex.frmLokalWebUpdate With {.bolAutoupdate = True}
+            f.Show()
+            Dim ende As Date = Now.AddSeconds(20)
+            Do While Now < ende AndAlso (f.BackgroundWorker1.IsBusy OrElse Not f.txtLog.Text.Contains("nicht gültig"))
+                DialogWaechter.Warten(50)
+            Loop
+            Assert.False(f.BackgroundWorker1.IsBusy)
+            Assert.Contains("Der Lizenzschlüssel ist nicht gültig.", f.txtLog.Text)
+            Assert.Empty(w.Meldungen)
+            f.Close()
+        End Using
     End Sub
 
     <Fact>
