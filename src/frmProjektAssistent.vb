@@ -191,6 +191,7 @@ Public Class frmProjektAssistent
             strPruefbuchBezeichnung = myDataRow.Item("Bezeichnung").ToString
             strGefunden = strGefunden & "Es wurde ein gültiges Prüfbuch in den Daten gefunden." & vbNewLine
             strGefunden = strGefunden & "Es wurde das gültige Prüfbuch " & strPruefbuchBezeichnung & " zugeordnet." & vbNewLine
+            Me.txtTab1Meldung.Text = strGefunden
             Me.MakeDatenComplete(strIDPruefbuch)
             Me.Refresh()
 
@@ -202,8 +203,6 @@ Public Class frmProjektAssistent
             Me.Cursor = Cursors.Default
             Exit Sub
         End If
-
-        Me.txtTab1Meldung.Text = strGefunden
 
     End Sub
 
@@ -936,6 +935,7 @@ Fehler:
             If IsDBNull(myDataRow.Item("LG")) = False Then strLG = myDataRow.Item("LG").ToString
             If IsDBNull(myDataRow.Item("ULG")) = False Then strULG = myDataRow.Item("ULG").ToString
             If IsDBNull(myDataRow.Item("Pos")) = False Then strPos = myDataRow.Item("Pos").ToString
+            If IsDBNull(myDataRow.Item("FPos")) = False Then strFPos = myDataRow.Item("FPos").ToString
 
             If strLG.Length > 0 Then
                 ' Pads to two digits and keeps the last two: "5" becomes "05", "12" stays "12",

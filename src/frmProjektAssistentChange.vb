@@ -713,7 +713,7 @@ Public Class frmProjektAssistentChange
   End Function
 
   ''' <summary>
-  ''' Reduces the logbook rows to those with a tender position of the same LG, ULG and Pos; the
+  ''' Reduces the logbook rows to those with a tender position of the same LG, ULG, Pos and FPos; the
   ''' result becomes dtDatenProjekt.
   ''' </summary>
   Private Function MakePruefbuchDaten() As Boolean
@@ -743,6 +743,7 @@ Public Class frmProjektAssistentChange
       If IsDBNull(drData("LG")) = False Then strlg = drData("LG").ToString
       If IsDBNull(drData("ULG")) = False Then strulg = drData("ULG").ToString
       If IsDBNull(drData("Pos")) = False Then strpos = drData("Pos").ToString
+      If IsDBNull(drData("FPos")) = False Then strFPos = drData("FPos").ToString
 
       If strlg.Length > 0 Then
         strlg = "00" & strlg

@@ -218,7 +218,7 @@ Partial Public Class frmProjekteEingabe
 
         Catch ex As Exception
             rptPruefbuch.Dispose()
-            aktfrmHaupt.Enabled = False
+            aktfrmHaupt.Enabled = True
             Me.Cursor = Cursors.Default
             aktfrmHaupt.Cursor = Cursors.Default
         End Try
@@ -316,7 +316,7 @@ Partial Public Class frmProjekteEingabe
 
         Catch ex As Exception
             rptPruefbuch.Dispose()
-            aktfrmHaupt.Enabled = False
+            aktfrmHaupt.Enabled = True
             Me.Cursor = Cursors.Default
             aktfrmHaupt.Cursor = Cursors.Default
         End Try

@@ -438,8 +438,8 @@ Partial Public Class frmProjekteEingabe
 
     ''' <summary>
     ''' Writes the header row of staProjekt back to staProjekte. It returns False when the
-    ''' connection cannot be opened or Projektkennung is empty. If the connection fails, the form is
-    ''' closed.
+    ''' connection cannot be opened, Projektkennung is empty or the write fails. If the connection
+    ''' fails, the form is closed.
     ''' </summary>
     Private Function Datenschreiben() As Boolean
         Datenschreiben = False
@@ -510,6 +510,7 @@ Partial Public Class frmProjekteEingabe
 
             dcbProjekt.Dispose()
             dadProjekt.Dispose()
+            Datenschreiben = True
 
         Catch ex As Exception
             MsgBox(ex.Message)
@@ -517,7 +518,6 @@ Partial Public Class frmProjekteEingabe
 
         myConnUserData.Close()
         myConnUserData.Dispose()
-        Datenschreiben = True
     End Function
 #End Region
 

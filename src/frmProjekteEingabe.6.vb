@@ -303,9 +303,8 @@ Partial Public Class frmProjekteEingabe
                     aktcolFIRST = aktcolFIRST + 1
                 End If
             Next
-            ' After the header loop, aktcolFIRST holds the number of visible columns. Row 0 across
-            ' those columns is repeated at the top of every printed page.
-            mySheet.SetRangeToRepeat(0, 0, 0, aktcolFIRST)
+            ' The header row 0 alone is repeated at the top of every printed page.
+            mySheet.SetRangeToRepeat(0, 0, -1, -1)
 
             '-- Suchen der Rows (Datenbank)
             '-- das jeweilige sheet beschreiben

@@ -90,6 +90,8 @@ Namespace C1.C1Excel
         Friend ReadOnly Name As String
         Friend RepeatRowFrom As Integer = -1
         Friend RepeatRowTo As Integer = -1
+        Friend RepeatColFrom As Integer = -1
+        Friend RepeatColTo As Integer = -1
 
         Friend Sub New(book As C1XLBook, name As String)
             _book = book
@@ -141,10 +143,12 @@ Namespace C1.C1Excel
             End Get
         End Property
 
-        ''' <summary>Rows rowFrom..rowTo are printed at the top of every page (print titles).</summary>
+        ''' <summary>Rows rowFrom..rowTo are printed at the top, columns colFrom..colTo at the left of every page (print titles); -1 is none.</summary>
         Public Sub SetRangeToRepeat(rowFrom As Integer, rowTo As Integer, colFrom As Integer, colTo As Integer)
             RepeatRowFrom = rowFrom
             RepeatRowTo = rowTo
+            RepeatColFrom = colFrom
+            RepeatColTo = colTo
         End Sub
 
         Friend ReadOnly Property Cells As IEnumerable(Of XLCell)
@@ -300,6 +304,7 @@ Namespace C1.C1Excel
             SetHeaderFooter(sh.Header, s.PrintSettings.Header)
             SetHeaderFooter(sh.Footer, s.PrintSettings.Footer)
             If s.RepeatRowFrom >= 0 Then sh.RepeatingRows = New CellRangeAddress(s.RepeatRowFrom, s.RepeatRowTo, -1, -1)
+            If s.RepeatColFrom >= 0 Then sh.RepeatingColumns = New CellRangeAddress(-1, -1, s.RepeatColFrom, s.RepeatColTo)
         End Sub
 
         Private Shared Function GetRow(sh As ISheet, i As Integer) As IRow
