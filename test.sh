@@ -23,7 +23,8 @@ runner="$packages/xunit.runner.console/2.9.3/tools/net452/xunit.console.exe"
 results="${LRX_ARTIFACTS:-.}/TestResults.xml"
 rm -f "$results"
 status=0
-MONO_IOMAP=all xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" \
+# A test that hangs ends the run after 40 minutes instead of holding it.
+MONO_IOMAP=all timeout 2400 xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" \
     "$out/LormeRex.Tests.dll" -noshadow -parallel none -xml "$results" "$@" || status=$?
 passed=$(grep -o 'passed="[0-9]*"' "$results" | head -1 | grep -o '[0-9]*' || echo 0)
 failed=$(grep -o 'failed="[0-9]*"' "$results" | head -1 | grep -o '[0-9]*' || echo 0)

@@ -25,7 +25,13 @@ Public Class DialogWaechter
                 Meldungen.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
                 f.DialogResult = Antwort
             ElseIf f.Modal AndAlso behandle IsNot Nothing Then
-                behandle(f)
+                ' A handler that fails closes the dialog, so that the test fails instead of hanging.
+                Try
+                    behandle(f)
+                Catch ex As Exception
+                    Meldungen.Add("Fehler im Dialog " & f.Name & ": " & ex.Message)
+                    f.DialogResult = DialogResult.Cancel
+                End Try
             End If
         Next
     End Sub
