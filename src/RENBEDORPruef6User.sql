@@ -74,7 +74,6 @@ CREATE TABLE staPruefbuchZDaten (
     Pos TEXT,
     FPos TEXT,
     LGULFPos TEXT,
-    Zeile INT,
     Pruefgut TEXT,
     Pruefart TEXT,
     Kurzbeschreibung TEXT,

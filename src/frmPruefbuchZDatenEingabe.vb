@@ -274,12 +274,10 @@ Public Class frmPruefbuchZDatenEingabe
                 End If
             End If
             aktdrPruefbuchZDaten.EndEdit()
+            datenschreiben = True
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
-
-
-        datenschreiben = True
     End Function
 
     Private Sub DatenschreibenControl(ByRef aktSteuerelement As System.Windows.Forms.Control, ByRef drAkt As DataRow)

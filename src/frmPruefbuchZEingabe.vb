@@ -392,7 +392,7 @@ Public Class frmPruefbuchZEingabe
         strSQL = "SELECT IDPruefbuchZDaten, IDPruefbuchZ, LG, ULG, Pos, FPos, LGULFPos, Pruefgut, Pruefart, Kurzbeschreibung, Beschreibung, Haeufigkeit, Veranlassung, Durchführung, Kostentragung, Grundlagen, Hilfsmittel, Dokumentation, Bemerkung, Aenderung, AenderungVon"
         strSQL &= " FROM staPruefbuchZDaten"
         strSQL &= " WHERE IDPruefbuchZ=?"
-        strSQL &= " ORDER BY LG, ULG, Pos, FPos, Zeile, LGULFPos"
+        strSQL &= " ORDER BY LG, ULG, Pos, FPos, LGULFPos"
         sqlCMD = New System.Data.OleDb.OleDbCommand(strSQL, myConnUserData)
         sqlCMD.Parameters.AddWithValue("?", If(strIDPruefbuchZ, ""))
         Try
@@ -842,8 +842,8 @@ Public Class frmPruefbuchZEingabe
     End Sub
 
     ''' <summary>
-    ''' Opens its own write connection in myConnUserData. It returns False only when the connection
-    ''' fails or a required field is empty; the caller closes the form only on True.
+    ''' Opens its own write connection in myConnUserData. It returns True only when the header and
+    ''' all rows were written; the caller closes the form only on True.
     ''' </summary>
     Private Function Datenschreiben() As Boolean
 
@@ -943,14 +943,13 @@ Public Class frmPruefbuchZEingabe
             adpAdapter.Dispose()
             '* End von Datenschreiben für Pruefbuch *
             '* Datenschreiben für Pruefpositionsdaten *
-            Call DatenschreibenPruefbuchZDaten()
+            Datenschreiben = DatenschreibenPruefbuchZDaten()
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
         '* Verbindung schliessen *
         myConnUserData.Close()
         myConnUserData.Dispose()
-        Datenschreiben = True
 
     End Function
 
@@ -1044,7 +1043,8 @@ Public Class frmPruefbuchZEingabe
     ''' <summary>
     ''' Writes the position rows by their in-memory Status. Rows with Status "Gelöscht" are deleted
     ''' in the database, "Neu" rows are inserted, "Bearbeitet" rows are updated, and rows with no
-    ''' Status are not written. Any exception ends the loop, so later rows are not written.
+    ''' Status are not written. Any exception ends the loop, so later rows are not written, and the
+    ''' result is False.
     ''' </summary>
     Private Function DatenschreibenPruefbuchZDaten() As Boolean
 
@@ -1209,13 +1209,11 @@ Public Class frmPruefbuchZEingabe
                         sqlCMD.Dispose()
                 End Select
             Next
+            'Rückgabe True wenn alles geschrieben
+            DatenschreibenPruefbuchZDaten = True
         Catch ex As System.Exception
             MsgBox(ex.Message)
         End Try
-
-
-        'Rückgabe True wenn alles geschrieben
-        DatenschreibenPruefbuchZDaten = True
     End Function
 
 

@@ -183,9 +183,9 @@ Public Class frmPruefbuchZListe
             Me.dgPruefbuchZ.Selected.Cells.Clear()
             Me.dgPruefbuchZ.Selected.Columns.Clear()
 
-            For c As Long = 0 To dgPruefbuchZ.Rows.Count
+            For c As Long = 0 To dgPruefbuchZ.Rows.Count - 1
                 row = dgPruefbuchZ.Rows(CInt(c))
-                If CStr(row.Cells("IDProjekt").Value.ToString) = strID Then
+                If CStr(row.Cells("IDPruefbuchZ").Value.ToString) = strID Then
                     dgPruefbuchZ.ActiveRow = row
                     dgPruefbuchZ.Selected.Rows.Add(row)
                     dgPruefbuchZ.ActiveRowScrollRegion.ScrollRowIntoView(row)

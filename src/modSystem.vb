@@ -13,10 +13,11 @@ Module modSystem
     End Structure
 
     ''' <summary>
-    ''' Gives every user full rights on a folder that the program created.
+    ''' Gives every user full rights on a folder that the program created. The program builds paths
+    ''' with backslashes, which MONO_IOMAP maps for System.IO only, so they are turned here.
     ''' </summary>
     Public Sub SetAccountRights(ByVal strPfad As String)
-        Dim info As UnixFileSystemInfo = UnixFileSystemInfo.GetFileSystemEntry(strPfad)
+        Dim info As UnixFileSystemInfo = UnixFileSystemInfo.GetFileSystemEntry(strPfad.Replace("\"c, "/"c))
         info.FileAccessPermissions = FileAccessPermissions.AllPermissions
     End Sub
 
@@ -26,7 +27,7 @@ Module modSystem
     ''' </summary>
     Public Function CheckAccountRights(ByVal strPfad As String) As AccessRightsDetail
         Dim aktDetail As New AccessRightsDetail
-        Dim info As UnixFileSystemInfo = UnixFileSystemInfo.GetFileSystemEntry(strPfad)
+        Dim info As UnixFileSystemInfo = UnixFileSystemInfo.GetFileSystemEntry(strPfad.Replace("\"c, "/"c))
         If Not info.Exists Then Return aktDetail
         Dim rechte As FileAccessPermissions = info.FileAccessPermissions
         Dim alle As FileAccessPermissions
