@@ -1,5 +1,4 @@
-' Stands in for the Jet OLE DB engine: OleDbCommand runs the program's Jet SQL on SQLite (Mono.Data.Sqlite).
-Imports System.Text.RegularExpressions
+' Stands in for the Jet OLE DB engine: OleDbCommand runs the program's SQL on SQLite (Mono.Data.Sqlite).
 Imports Mono.Data.Sqlite
 
 Namespace Global.System.Data.OleDb
@@ -11,7 +10,7 @@ Namespace Global.System.Data.OleDb
         Private ReadOnly _parameters As OleDbParameterCollection
 
         Public Sub New(cmdText As String, connection As OleDbConnection)
-            Me.New(New SqliteCommand(ToSqlite(cmdText), If(connection Is Nothing, Nothing, connection.Inner)))
+            Me.New(New SqliteCommand(cmdText, If(connection Is Nothing, Nothing, connection.Inner)))
         End Sub
 
         ' Wraps a command that is already SQLite SQL (from the command builder).
@@ -33,11 +32,6 @@ Namespace Global.System.Data.OleDb
         Public Sub Dispose() Implements IDisposable.Dispose
             Inner.Dispose()
         End Sub
-
-        ' Jet accepts "DELETE table WHERE ..." without FROM; SQLite needs the FROM.
-        Private Shared Function ToSqlite(sql As String) As String
-            Return Regex.Replace(If(sql, ""), "^\s*DELETE\s+(?!FROM\b)", "DELETE FROM ", RegexOptions.IgnoreCase)
-        End Function
 
     End Class
 
