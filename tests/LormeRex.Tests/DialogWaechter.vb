@@ -45,6 +45,12 @@ Public Class DialogWaechter
         Loop
     End Sub
 
+    ''' <summary>Clicks the button (or ribbon tool) named strName on form f and lets the message loop run.</summary>
+    Public Shared Sub Klicken(ByVal f As Form, ByVal strName As String)
+        DirectCast(f.Controls.Find(strName, True)(0), Button).PerformClick()
+        Application.DoEvents()
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         tim.Stop()
         tim.Dispose()

@@ -52,7 +52,7 @@ Public Class HauptTests
     End Function
 
     Private Shared Sub Klicken(ByVal f As frmHaupt, ByVal strKey As String)
-        CType(f.Controls.Find(strKey, True)(0), Button).PerformClick()
+        DialogWaechter.Klicken(f, strKey)
         DialogWaechter.Warten(300)
     End Sub
 

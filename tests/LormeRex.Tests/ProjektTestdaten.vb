@@ -69,10 +69,4 @@ Public Class ProjektTestdaten
     Public Shared Sub Aktiviere(f As Form)
         GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {EventArgs.Empty})
     End Sub
-
-    ''' <summary>The ribbon tool button of form f with key strKey, clicked.</summary>
-    Public Shared Sub Werkzeug(f As Form, strKey As String)
-        CType(f.Controls.Find(strKey, True)(0), Button).PerformClick()
-        Application.DoEvents()
-    End Sub
 End Class

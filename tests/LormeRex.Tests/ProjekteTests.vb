@@ -40,7 +40,7 @@ Public Class ProjekteTests
         Using w As New DialogWaechter() With {.Antwort = DialogResult.Yes}
             ' A click on a cell selects its row.
             g.CurrentCell = g.Rows(1).Cells("Projektkennung")
-            T.Werkzeug(l, "frmProjektListeMnuProjektBearbeiten")
+            DialogWaechter.Klicken(l, "frmProjektListeMnuProjektBearbeiten")
             DialogWaechter.Warten(400)
             Dim f = Application.OpenForms.OfType(Of LormeRex.frmProjekteEingabe).Single()
             Assert.Equal({"P1", "Umfahrung Testdorf", "Umfahrung Testdorf"}, {f.aktSTRIDProjekt, f.Text, f.txtProjektkennung.Text})
@@ -48,7 +48,7 @@ Public Class ProjekteTests
             f.Close()
 
             g.CurrentCell = g.Rows(1).Cells("Projektkennung")
-            T.Werkzeug(l, "frmProjektListeMnuProjektLoeschen")
+            DialogWaechter.Klicken(l, "frmProjektListeMnuProjektLoeschen")
             Assert.Equal({"Wollen Sie das ausgewählte Projekt löschen?"}, w.Meldungen)
         End Using
         Assert.Equal({"Brücke Nord"}, Spalte(l.dgProjekt, "Projektkennung"))
@@ -63,12 +63,12 @@ Public Class ProjekteTests
         Dim f = Oeffne()
         Using w As New DialogWaechter()
             f.txtProjektkennung.Text = ""
-            T.Werkzeug(f, "frmProjektEingabeMnuProjektSpeichern")
+            DialogWaechter.Klicken(f, "frmProjektEingabeMnuProjektSpeichern")
             Assert.Equal({"Bitte tragen Sie eine Bezeichnung ein!"}, w.Meldungen)
             Assert.False(f.IsDisposed)
 
             f.txtProjektkennung.Text = "Umfahrung Neudorf"
-            T.Werkzeug(f, "frmProjektEingabeMnuProjektSpeichern")
+            DialogWaechter.Klicken(f, "frmProjektEingabeMnuProjektSpeichern")
             Assert.True(f.IsDisposed)
         End Using
         Assert.Equal("Umfahrung Neudorf", db.Query(True, "SELECT Projektkennung FROM staProjekte").Rows(0)(0))
@@ -82,7 +82,7 @@ Public Class ProjekteTests
         db.Exec(True, "DELETE FROM staProjekte")
         Using w As New DialogWaechter()
             f.txtProjektkennung.Text = "Umfahrung Neudorf"
-            T.Werkzeug(f, "frmProjektEingabeMnuProjektSpeichern")
+            DialogWaechter.Klicken(f, "frmProjektEingabeMnuProjektSpeichern")
             Assert.Single(w.Meldungen)
             Assert.False(f.IsDisposed)
             Assert.Equal("Umfahrung Neudorf", f.txtProjektkennung.Text)
@@ -117,7 +117,7 @@ Public Class ProjekteTests
         ProgrammRessourcen.Einrichten()
         Dim f = Oeffne()
         Filter(f, "Pruefgut", "verdicht")
-        T.Werkzeug(f, strWerkzeug)
+        DialogWaechter.Klicken(f, strWerkzeug)
 
         Dim p = Application.OpenForms.OfType(Of LormeRex.frmPrint).Single()
         Dim dv = CType(p.aktC1Report.DataSource.Recordset, DataView)
@@ -138,7 +138,7 @@ Public Class ProjekteTests
                                           k.butWeiter.PerformClick()
                                           Return True
                                       End Function)
-            T.Werkzeug(f, "frmProjektEingabeMnuProjektDruckenConfig")
+            DialogWaechter.Klicken(f, "frmProjektEingabeMnuProjektDruckenConfig")
         End Using
         f.Dispose()
 
@@ -160,7 +160,7 @@ Public Class ProjekteTests
         Filter(f, "Pruefgut", "verdicht")
         Dim strPfad As String = Path.Combine(db.Ordner, "export.xls")
         Using w As New DialogWaechter(Function(d) T.Dateiwahl(d, strPfad)) With {.Antwort = DialogResult.No}
-            T.Werkzeug(f, "frmProjektEingabeMnuProjektExcelExport")
+            DialogWaechter.Klicken(f, "frmProjektEingabeMnuProjektExcelExport")
             Assert.Contains("Der Export wurde erfolgreich durchgeführt!", w.Meldungen.Single())
         End Using
         f.Dispose()

@@ -34,10 +34,6 @@ Public Class ProtokolleTests
         Return f
     End Function
 
-    Private Shared Sub Klicken(ByVal f As Form, ByVal strName As String)
-        DirectCast(f.Controls.Find(strName, True)(0), Button).PerformClick()
-    End Sub
-
     <Fact>
     Public Sub ListShowsTheFilesAndCopiesOneAndAllWithoutOverwriting()
         Dim strOrdner As String = ProtokollOrdner()
@@ -60,15 +56,15 @@ Public Class ProtokolleTests
             ' One file: copied, then opened with its program, which Mono without a desktop cannot.
             f.dgOrdner.Selected.Rows.Add(f.dgOrdner.Rows(0))
             Try
-                Klicken(f, "butEditPruefbuchDaten")
+                DialogWaechter.Klicken(f, "butEditPruefbuchDaten")
             Catch ex As System.ComponentModel.Win32Exception
             End Try
             Assert.Equal("Anleitung", File.ReadAllText(Path.Combine(strZiel, "Anleitung.txt")))
 
             ' An existing file is neither overwritten by the single copy nor by copying all.
             File.WriteAllText(Path.Combine(strZiel, "Anleitung.txt"), "geändert")
-            Klicken(f, "butEditPruefbuchDaten")
-            Klicken(f, "butProtokolleKomplett")
+            DialogWaechter.Klicken(f, "butEditPruefbuchDaten")
+            DialogWaechter.Klicken(f, "butProtokolleKomplett")
             Assert.Equal({"Das Protokoll ist in dem ausgewählten Ordner bereits vorhanden und kann daher nicht kopiert werden.",
                           "Alle Protokolle wurden in das ausgewählte Verzeichnis kopiert."}, w.Meldungen)
             Assert.Equal("geändert", File.ReadAllText(Path.Combine(strZiel, "Anleitung.txt")))
@@ -113,7 +109,7 @@ Public Class ProtokolleTests
                                    End Function)
             Using w
                 Using f As LormeRex.frmProtokolleListe = ListeZeigen()
-                    Klicken(f, "mnuProtokolleAktualisieren")
+                    DialogWaechter.Klicken(f, "mnuProtokolleAktualisieren")
                     Assert.Equal({"Die Protokoll-Datei konnte vom RENBEDOR-Server nicht geladen werden!"}, w.Meldungen)
                     Assert.True(bolAbbruchSichtbar)
                     Assert.Equal(2, f.dgOrdner.Rows.Count)

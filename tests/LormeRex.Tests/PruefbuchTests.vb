@@ -20,11 +20,6 @@ Public Class PruefbuchTests
         Return db
     End Function
 
-    Friend Shared Sub Klick(ByVal frm As Form, ByVal strName As String)
-        DirectCast(frm.Controls.Find(strName, True)(0), Button).PerformClick()
-        Application.DoEvents()
-    End Sub
-
     <Fact>
     Public Sub ListeZeigtDieAktivenBuecherUndOeffnetEinBuchEinmalMitSeinenZeilen()
         Start()
@@ -37,7 +32,7 @@ Public Class PruefbuchTests
 
             For i As Integer = 1 To 2
                 liste.dgPruefbuch.Selected.Rows.Add(liste.dgPruefbuch.Rows(0))
-                Klick(liste, "frmPruefbuchListeMnuPruefbuchAnzeigen")
+                DialogWaechter.Klicken(liste, "frmPruefbuchListeMnuPruefbuchAnzeigen")
             Next
             Dim buecher = Application.OpenForms.OfType(Of LormeRex.frmPruefbuchEingabe)().ToList()
             Assert.Equal(1, buecher.Count)
@@ -65,12 +60,12 @@ Public Class PruefbuchTests
             Dim grid = buch.dgPruefbuchDaten
 
             grid.Selected.Rows.Add(grid.Rows(2))
-            Klick(buch, "butEditPruefbuchDaten")
+            DialogWaechter.Klicken(buch, "butEditPruefbuchDaten")
             Assert.Equal({"02", "01", "01", "A", "Fenster außen", "Sichtprüfung"}, felder)
 
             grid.Controls.Find("Pruefgut", True)(0).Text = "fenster"
             Assert.Equal("Datensätze: 2", buch.lblDatensaetze.Text)
-            Klick(buch, "frmPruefbuchEingabeMnuDrucken")
+            DialogWaechter.Klicken(buch, "frmPruefbuchEingabeMnuDrucken")
             Dim druck = Application.OpenForms.OfType(Of LormeRex.frmPrint)().Single()
             Assert.True(druck.aktC1Report.PageCount > 0)
             Assert.Equal(2, DirectCast(druck.aktC1Report.DataSource.Recordset, DataView).Count)

@@ -48,10 +48,10 @@ Public Class PruefbuchZTests
             Dim liste As New frmPruefbuchZListe With {.MdiParent = aktfrmHaupt}
             liste.Show()
             DialogWaechter.Warten(400)
-            PruefbuchTests.Klick(liste, "frmPruefbuchZListeMnuPruefbuchZErstellen")
+            DialogWaechter.Klicken(liste, "frmPruefbuchZListeMnuPruefbuchZErstellen")
             Dim buch = ZBuch()
             DirectCast(buch.Controls.Find("cmbIDPruefbuch", True)(0), Infragistics.Win.UltraWinEditors.UltraComboEditor).Value = "B1"
-            PruefbuchTests.Klick(buch, "frmProjektEingabeMnuProjektSpeichern")
+            DialogWaechter.Klicken(buch, "frmProjektEingabeMnuProjektSpeichern")
             Assert.Empty(db.Query(True, "SELECT * FROM staPruefbuchZ").Rows)
             buch.txtBezeichnung.Text = "Zusatz Nord"
 
@@ -68,10 +68,10 @@ Public Class PruefbuchZTests
                                  d.txtPruefgut.Text = "Geländer"
                                  d.butSchreiben.PerformClick()
                              End Sub)
-            PruefbuchTests.Klick(buch, "butNeuPruefbuchZDaten")
+            DialogWaechter.Klicken(buch, "butNeuPruefbuchZDaten")
             Assert.Equal({"Bitte tragen Sie eine Bezeichnung ein!", "Bitte tragen Sie eine LG ein!", "Bitte tragen Sie ein Prüfgut ein!"}, w.Meldungen)
 
-            PruefbuchTests.Klick(buch, "frmProjektEingabeMnuProjektSpeichern")
+            DialogWaechter.Klicken(buch, "frmProjektEingabeMnuProjektSpeichern")
             Assert.True(buch.IsDisposed)
             Dim z As DataRow = db.Query(True, "SELECT * FROM staPruefbuchZ").Rows.Cast(Of DataRow).Single()
             Assert.Equal({"Zusatz Nord", "B1"}, {z("Bezeichnung"), z("IDPruefbuch")})
@@ -79,7 +79,7 @@ Public Class PruefbuchZTests
 
             ' The list selects the saved book; it reopens with its row, which is edited.
             Assert.Equal("Zusatz Nord", liste.dgPruefbuchZ.Selected.Rows(0).Cells("Bezeichnung").Text)
-            PruefbuchTests.Klick(liste, "frmPruefbuchZListeMnuPruefbuchZBearbeiten")
+            DialogWaechter.Klicken(liste, "frmPruefbuchZListeMnuPruefbuchZBearbeiten")
             buch = ZBuch()
             Assert.Equal("Buch aktiv", buch.txSPruefbuch.Text)
             Dim grid = buch.dgPruefbuchZDaten
@@ -89,14 +89,14 @@ Public Class PruefbuchZTests
                                  d.txtPruefgut.Text = "Geländer Süd"
                                  d.butSchreiben.PerformClick()
                              End Sub)
-            PruefbuchTests.Klick(buch, "butEditPruefbuchZDaten")
+            DialogWaechter.Klicken(buch, "butEditPruefbuchZDaten")
             buch.txtBezeichnung.Text = "Zusatz Süd"
-            PruefbuchTests.Klick(buch, "frmProjektEingabeMnuProjektSpeichern")
+            DialogWaechter.Klicken(buch, "frmProjektEingabeMnuProjektSpeichern")
             Assert.Equal("Zusatz Süd", db.Query(True, "SELECT Bezeichnung FROM staPruefbuchZ").Rows(0)(0))
             Assert.Equal({z("IDPruefbuchZ") & "|01|02|0A|01020A|Geländer Süd"}, Zeilen(db))
 
             w.Antwort = DialogResult.Yes
-            PruefbuchTests.Klick(liste, "frmPruefbuchZListeMnuPruefbuchZLoeschen")
+            DialogWaechter.Klicken(liste, "frmPruefbuchZListeMnuPruefbuchZLoeschen")
             Assert.Empty(db.Query(True, "SELECT * FROM staPruefbuchZ").Rows)
             Assert.Empty(Zeilen(db))
             Assert.Equal(0, liste.dgPruefbuchZ.Rows.Count)
@@ -119,25 +119,25 @@ Public Class PruefbuchZTests
                                  d.txtPruefgut.Text = "Neu"
                                  d.butSchreiben.PerformClick()
                              End Sub)
-            PruefbuchTests.Klick(buch, "butNeuPruefbuchZDaten")
+            DialogWaechter.Klicken(buch, "butNeuPruefbuchZDaten")
             Dim grid = buch.dgPruefbuchZDaten
             Assert.Equal({"|Alt", "Neu|Neu"}, grid.Rows.Select(Function(r) r.Cells("Status").Text & "|" & r.Cells("Pruefgut").Text).ToArray())
 
             ' The new row goes at once, the stored one is marked.
             grid.Selected.Rows.Add(grid.Rows(0))
             grid.Selected.Rows.Add(grid.Rows(1))
-            PruefbuchTests.Klick(buch, "butDeletePruefbuchZDaten")
+            DialogWaechter.Klicken(buch, "butDeletePruefbuchZDaten")
             Assert.Equal({"Gelöscht|Alt"}, grid.Rows.Select(Function(r) r.Cells("Status").Text & "|" & r.Cells("Pruefgut").Text).ToArray())
 
             ' A failed write shows the error and keeps the book open with its changes.
             db.Exec(True, "ALTER TABLE staPruefbuchZ RENAME TO staWeg")
-            PruefbuchTests.Klick(buch, "frmProjektEingabeMnuProjektSpeichern")
+            DialogWaechter.Klicken(buch, "frmProjektEingabeMnuProjektSpeichern")
             Assert.False(buch.IsDisposed)
             Assert.NotEmpty(w.Meldungen)
             Assert.Equal({"Z1|01||||Alt"}, Zeilen(db))
 
             db.Exec(True, "ALTER TABLE staWeg RENAME TO staPruefbuchZ")
-            PruefbuchTests.Klick(buch, "frmProjektEingabeMnuProjektSpeichern")
+            DialogWaechter.Klicken(buch, "frmProjektEingabeMnuProjektSpeichern")
             Assert.True(buch.IsDisposed)
             Assert.Empty(Zeilen(db))
             aktfrmHaupt.Close()
