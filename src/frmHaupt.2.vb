@@ -143,7 +143,7 @@ Partial Public Class frmHaupt
     Private Sub WebSeiteOeffnen(ByVal strAdresse As String)
         If strAdresse = "" Then Exit Sub
         Try
-            Process.Start(strAdresse)
+            DateiOeffnen(strAdresse)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "RENBEDOR Prüfbuch")
         End Try
@@ -194,9 +194,12 @@ Partial Public Class frmHaupt
                 If Trim(strSYSProxyDomain) <> "" Then
                     strUser = Trim(strSYSProxyDomain) & "\" & strSYSProxyUser
                 End If
+                Dim strAuthType As String = If(strSYSProxyAuthType >= 0 And strSYSProxyAuthType <= 9, strAuthTypen(strSYSProxyAuthType), "")
+                Dim objCredential As New NetworkCredential(strUser, strSYSProxyPassword)
                 Dim reqCredentialCache As New CredentialCache()
-                reqCredentialCache.Add(New Uri(strProxy), If(strSYSProxyAuthType >= 0 And strSYSProxyAuthType <= 9, strAuthTypen(strSYSProxyAuthType), ""), _
-                                       New NetworkCredential(strUser, strSYSProxyPassword))
+                ' Mono looks proxy credentials up under the request's address, so the credential stands there too.
+                reqCredentialCache.Add(New Uri(strProxy), strAuthType, objCredential)
+                reqCredentialCache.Add(objRequest.RequestUri, strAuthType, objCredential)
                 objRequest.Proxy = New WebProxy(strProxy, True)
                 objRequest.Proxy.Credentials = reqCredentialCache
                 objRequest.KeepAlive = False

@@ -474,6 +474,7 @@ Public Class frmHaupt
             ' window.
             aktfrm.TopMost = True
             aktfrm.ShowDialog(Me)
+            aktfrm.Dispose()
 
             ' The wizard reports its result through the same clsLizenzPur instance it was given.
             ' Only "Erfolg" keeps the start going, and even then only if re-reading the licence
@@ -548,12 +549,10 @@ Public Class frmHaupt
          ByVal e As System.Windows.Forms.FormClosingEventArgs) _
         Handles MyBase.FormClosing
 
-        ' Errors while saving the start settings or exiting are ignored, so closing is never
-        ' blocked.
+        ' Errors while saving the start settings are ignored, so closing is never blocked. The
+        ' application ends when its main form closes.
         Try
             SetFormStart()
-            Application.Exit()
-            Application.ExitThread()
         Catch ex As Exception
 
         End Try
@@ -623,6 +622,7 @@ Handles MyBase.ResizeBegin
         aktfrm.ControlBox = False
         aktfrm.StartPosition = FormStartPosition.CenterParent
         aktfrm.ShowDialog(Me)
+        aktfrm.Dispose()
         ' The ribbon is rebuilt after the dialog, because the wizard can change licence validity.
         MakeMenu(bolSYSAppLizenzGueltig)
     End Sub
@@ -641,6 +641,7 @@ Handles MyBase.ResizeBegin
         aktfrm.ControlBox = False
         aktfrm.StartPosition = FormStartPosition.CenterParent
         aktfrm.ShowDialog(Me)
+        aktfrm.Dispose()
         MakeMenu(bolSYSAppLizenzGueltig)
     End Sub
 

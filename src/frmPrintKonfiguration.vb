@@ -196,6 +196,8 @@ Public Class frmPrintKonfiguration
     End Sub
 
     Private Sub butTab1Abbruch_Click(sender As System.Object, e As System.EventArgs) Handles butTab1Abbruch.Click
+        ' The grid edits the shared data set, so its unsaved edits are undone.
+        dsPrintTabelleConfig.RejectChanges()
         Me.Close()
     End Sub
 

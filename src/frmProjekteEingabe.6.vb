@@ -56,6 +56,7 @@ Partial Public Class frmProjekteEingabe
             DatenlesenPruefbuchZusatz(strValueCol)
             MergeDatenZusatz()
             ListfillProjektDaten()
+            lblDatensaetze.Text = "Datensätze: " & dgProjektDaten.Rows.FilteredInRowCount
 
             ' The connection stays open until all three loading steps have run.
             myConnUserData.Close()
@@ -352,10 +353,10 @@ Partial Public Class frmProjekteEingabe
                                                       "Wollen Sie die Datei öffnen?", "Excel Export", _
                                                       MessageBoxButtons.YesNo, MessageBoxIcon.Information, MessageBoxDefaultButton.Button2, _
                                                       MessageBoxOptions.DefaultDesktopOnly, False) = DialogResult.Yes Then
-                    Process.Start(strFilename)
+                    DateiOeffnen(strFilename)
                 End If
             Catch myExepEtion As Exception
-                ' Any exception from Save or Process.Start shows this same message.
+                ' Any exception from Save or DateiOeffnen shows this same message.
                 MsgBox("Die Datei konnte nicht erstellt werden, da Sie verwendet wird")
             End Try
 

@@ -83,6 +83,7 @@ Public Class frmProtokollUpdate
         frmKonfiguration.ControlBox = False
         frmKonfiguration.StartPosition = FormStartPosition.CenterParent
         frmKonfiguration.ShowDialog(Me)
+        frmKonfiguration.Dispose()
 
         'Reload Proxy Configuration
         ProxyDatenlesen()
@@ -276,6 +277,8 @@ Public Class frmProtokollUpdate
                     reqCredentialCache.Add(New Uri(strSYSProxyServer), strAuthType, New NetworkCredential(strSYSProxyUser, strSYSProxyPassword))
                     objRequest.Proxy.Credentials = reqCredentialCache
                 End If
+                ' Mono looks proxy credentials up under the request's address, so the credential stands there too.
+                reqCredentialCache.Add(objRequest.RequestUri, strAuthType, reqCredentialCache.GetCredential(New Uri(strSYSProxyServer), strAuthType))
 
                 ' Only requests that go through a configured proxy use HTTP/1.0 without
                 ' keep-alive.

@@ -385,7 +385,7 @@ Public Class frmProtokolleListe
                     ' Opens the copy with its associated program only if it is found in the target
                     ' folder.
                     If System.IO.File.Exists(System.IO.Path.Combine(objAktFolderBrowserDialog.SelectedPath, aktDataRow("Dateiname").ToString)) Then
-                        Process.Start(System.IO.Path.Combine(objAktFolderBrowserDialog.SelectedPath, aktDataRow("Dateiname").ToString))
+                        DateiOeffnen(System.IO.Path.Combine(objAktFolderBrowserDialog.SelectedPath, aktDataRow("Dateiname").ToString))
                     Else
                         MessageBox.Show("Das Protokoll konnte nicht kopiert werden.", "Protokolle", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     End If

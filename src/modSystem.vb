@@ -64,6 +64,18 @@ Module modSystem
         Return String.Equals(CStr(If(strTyp, "")), "Server", StringComparison.OrdinalIgnoreCase)
     End Function
 
+    ''' <summary>
+    ''' Opens a file or web address with the program the desktop assigns to it: on Unix through
+    ''' xdg-open (Mono's Process.Start cannot), elsewhere through Process.Start.
+    ''' </summary>
+    Public Sub DateiOeffnen(ByVal strPfad As String)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            Process.Start(New ProcessStartInfo("xdg-open", """" & strPfad & """") With {.UseShellExecute = False})
+        Else
+            Process.Start(strPfad)
+        End If
+    End Sub
+
 End Module
 
 ''' <summary>

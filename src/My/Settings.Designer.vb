@@ -1,8 +1,7 @@
 '------------------------------------------------------------------------------
 ' The program's settings (My/Settings.settings). The addresses of the vendor's servers are kept
 ' here, so that a setting points them at this machine. The Web* settings are the addresses of the
-' web pages the ribbon's RENBEDOR and Info commands open; they are empty (not known), and an empty
-' one opens nothing.
+' web pages the ribbon's RENBEDOR and Info commands open; an empty one opens nothing.
 '------------------------------------------------------------------------------
 
 Option Strict On
@@ -35,7 +34,7 @@ Namespace My
 
         <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
-         Global.System.Configuration.DefaultSettingValueAttribute("")> _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://www.renbedor.at/")> _
         Public ReadOnly Property WebHomepage() As String
             Get
                 Return CType(Me("WebHomepage"), String)
@@ -44,7 +43,7 @@ Namespace My
 
         <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
-         Global.System.Configuration.DefaultSettingValueAttribute("")> _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://www.renbedor.at/shop")> _
         Public ReadOnly Property WebShop() As String
             Get
                 Return CType(Me("WebShop"), String)
@@ -53,7 +52,7 @@ Namespace My
 
         <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
-         Global.System.Configuration.DefaultSettingValueAttribute("")> _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://www.renbedor.at/veranstaltungen")> _
         Public ReadOnly Property WebVeranstaltungen() As String
             Get
                 Return CType(Me("WebVeranstaltungen"), String)
@@ -62,7 +61,7 @@ Namespace My
 
         <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
-         Global.System.Configuration.DefaultSettingValueAttribute("")> _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://www.renbedor.at/newsletter")> _
         Public ReadOnly Property WebNewsletter() As String
             Get
                 Return CType(Me("WebNewsletter"), String)
@@ -71,7 +70,7 @@ Namespace My
 
         <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
-         Global.System.Configuration.DefaultSettingValueAttribute("")> _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://www.renbedor.at/publikationen")> _
         Public ReadOnly Property WebPublikationen() As String
             Get
                 Return CType(Me("WebPublikationen"), String)
@@ -80,7 +79,7 @@ Namespace My
 
         <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
-         Global.System.Configuration.DefaultSettingValueAttribute("")> _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://www.renbedor.at/rve")> _
         Public ReadOnly Property WebRVE() As String
             Get
                 Return CType(Me("WebRVE"), String)
@@ -89,7 +88,7 @@ Namespace My
 
         <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
-         Global.System.Configuration.DefaultSettingValueAttribute("")> _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://www.renbedor.at/rvs")> _
         Public ReadOnly Property WebRVS() As String
             Get
                 Return CType(Me("WebRVS"), String)
@@ -98,7 +97,7 @@ Namespace My
 
         <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
-         Global.System.Configuration.DefaultSettingValueAttribute("")> _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://www.renbedor.at/woerterbuch")> _
         Public ReadOnly Property WebWoerterbuch() As String
             Get
                 Return CType(Me("WebWoerterbuch"), String)
@@ -107,7 +106,7 @@ Namespace My
 
         <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
-         Global.System.Configuration.DefaultSettingValueAttribute("")> _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://www.renbedor.at/leistungsbeschreibungen")> _
         Public ReadOnly Property WebLeistungsbeschreibungen() As String
             Get
                 Return CType(Me("WebLeistungsbeschreibungen"), String)
@@ -116,7 +115,7 @@ Namespace My
 
         <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
-         Global.System.Configuration.DefaultSettingValueAttribute("")> _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://www.renbedor.at/authentische-interpretationen")> _
         Public ReadOnly Property WebAuthentischeInterpretationen() As String
             Get
                 Return CType(Me("WebAuthentischeInterpretationen"), String)
@@ -125,7 +124,7 @@ Namespace My
 
         <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
-         Global.System.Configuration.DefaultSettingValueAttribute("")> _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://www.renbedor.at/organisation")> _
         Public ReadOnly Property WebOrganisation() As String
             Get
                 Return CType(Me("WebOrganisation"), String)
@@ -134,7 +133,7 @@ Namespace My
 
         <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
-         Global.System.Configuration.DefaultSettingValueAttribute("")> _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://www.renbedor.at/kontakt")> _
         Public ReadOnly Property WebKontakt() As String
             Get
                 Return CType(Me("WebKontakt"), String)
@@ -143,7 +142,7 @@ Namespace My
 
         <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
-         Global.System.Configuration.DefaultSettingValueAttribute("")> _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://www.renbedor.at/agb")> _
         Public ReadOnly Property WebAGB() As String
             Get
                 Return CType(Me("WebAGB"), String)
@@ -152,7 +151,7 @@ Namespace My
 
         <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
-         Global.System.Configuration.DefaultSettingValueAttribute("")> _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://www.renbedor.at/servicebereich-abo")> _
         Public ReadOnly Property WebServicebereichAbo() As String
             Get
                 Return CType(Me("WebServicebereichAbo"), String)
@@ -161,7 +160,7 @@ Namespace My
 
         <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
-         Global.System.Configuration.DefaultSettingValueAttribute("")> _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://www.renbedor.at/problemmeldung")> _
         Public ReadOnly Property WebProblemmeldung() As String
             Get
                 Return CType(Me("WebProblemmeldung"), String)
@@ -170,7 +169,7 @@ Namespace My
 
         <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
-         Global.System.Configuration.DefaultSettingValueAttribute("")> _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://www.renbedor.at/hilfe")> _
         Public ReadOnly Property WebHilfe() As String
             Get
                 Return CType(Me("WebHilfe"), String)

@@ -34,11 +34,13 @@ Public Class HauptTests
     End Function
 
     Private Shared bolAssistentBeantwortet As Boolean
+    Private Shared aktAssistent As frmLizenzAssistent
 
     ''' <summary>Closes the licence wizard with Abbrechen, every other dialog with Close.</summary>
     Private Shared Function Assistent(ByVal f As Form, ByVal geoeffnet As List(Of String)) As Boolean
         If TypeOf f Is frmLizenzAssistent Then
             bolAssistentBeantwortet = True
+            aktAssistent = CType(f, frmLizenzAssistent)
             CType(f, frmLizenzAssistent).butAbbruch.PerformClick()
         ElseIf Not geoeffnet.Contains(f.Name) Then
             geoeffnet.Add(f.Name)
@@ -69,6 +71,46 @@ Public Class HauptTests
                 Assert.Equal({"Lizenz", "RENBEDOR", "Info"}, {"Start", "Lizenz", "Update", "RENBEDOR", "Info"}.Where(Function(k) tabs(k).Visible))
                 Assert.False(bolSYSAppLizenzGueltig)
                 Assert.Empty(w.Meldungen)
+                ' A dialog with an owner that is left to the finalizer ends the program under Mono.
+                Assert.True(aktAssistent.IsDisposed)
+                Klicken(f, "mnuDatenLizenz")
+                Assert.True(aktAssistent.IsDisposed)
+            Finally
+                f.Dispose()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Schliessen_speichert_die_Fensterposition_fuer_den_naechsten_Start()
+        Dim strSettings As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), "RENBEDORPruef6", "Settings.xml")
+        Dim geoeffnet As New List(Of String)
+        Using w As New DialogWaechter(Function(d) Assistent(d, geoeffnet))
+            Dim strOrdner As String = NeuerOrdner()
+            Dim f As frmHaupt = HauptStarten(strOrdner)
+            If File.Exists(strSettings) Then File.Delete(strSettings)
+            f.Bounds = New Drawing.Rectangle(40, 30, 900, 700)
+            f.Close()
+            Assert.True(f.IsDisposed)
+            Assert.True(File.Exists(strSettings))
+
+            f = HauptStarten(strOrdner)
+            Try
+                Assert.Equal(New Drawing.Rectangle(40, 30, 900, 700), f.Bounds)
+            Finally
+                f.Dispose()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Web_Seiten_oeffnen_ihre_Adresse_mit_xdg_open()
+        Dim geoeffnet As New List(Of String)
+        Using w As New DialogWaechter(Function(d) Assistent(d, geoeffnet)), x As New XdgOpenProtokoll()
+            Dim f As frmHaupt = HauptStarten(NeuerOrdner())
+            Try
+                Klicken(f, "mnuRENBEDORShop")
+                Assert.Equal({"https://www.renbedor.at/shop"}, x.Geoeffnet())
             Finally
                 f.Dispose()
             End Try
@@ -118,6 +160,57 @@ Public Class HauptTests
             Assert.Equal({"Der RENBEDOR Lizenzserver hat die Aktivierung abgelehnt: Der Lizenzschlüssel ist nicht gültig."}, w.Meldungen)
             Assert.Equal(0, db.Query(False, "SELECT * FROM staAppLizenzen").Rows.Count)
             f.Dispose()
+        End Using
+    End Sub
+
+    ''' <summary>A proxy on a free port of 127.0.0.1 that asks for Basic credentials and answers 200 once it has them.</summary>
+    Private Shared Function BasicProxy(ByVal strAnmeldung As String) As Net.Sockets.TcpListener
+        Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        l.Start()
+        Dim strErwartet As String = "Proxy-Authorization: Basic " & Convert.ToBase64String(Text.Encoding.ASCII.GetBytes(strAnmeldung))
+        Dim proxy As New Threading.Thread(
+            Sub()
+                Try
+                    Do
+                        Using c As Net.Sockets.TcpClient = l.AcceptTcpClient(), s As Stream = c.GetStream(), r As New StreamReader(s, Text.Encoding.ASCII)
+                            Dim kopf As New List(Of String)
+                            Dim strZeile As String = r.ReadLine()
+                            Do Until String.IsNullOrEmpty(strZeile)
+                                kopf.Add(strZeile)
+                                strZeile = r.ReadLine()
+                            Loop
+                            Dim strAntwort As String = If(kopf.Contains(strErwartet), "HTTP/1.0 200 OK", "HTTP/1.0 407 Proxy Authentication Required" & vbCrLf & "Proxy-Authenticate: Basic realm=""test""")
+                            Dim b As Byte() = Text.Encoding.ASCII.GetBytes(strAntwort & vbCrLf & "Content-Length: 0" & vbCrLf & vbCrLf)
+                            s.Write(b, 0, b.Length)
+                        End Using
+                    Loop
+                Catch ex As Exception
+                    ' The listener was stopped.
+                End Try
+            End Sub) With {.IsBackground = True}
+        proxy.Start()
+        Return l
+    End Function
+
+    <Fact>
+    Public Sub Online_Verbindung_testen_meldet_sich_mit_Basic_beim_Proxy_an()
+        Dim geoeffnet As New List(Of String)
+        Dim l As Net.Sockets.TcpListener = BasicProxy("meier:geheim")
+        Using w As New DialogWaechter(Function(d) Assistent(d, geoeffnet))
+            Dim f As frmHaupt = HauptStarten(NeuerOrdner())
+            Try
+                strSYSProxyServer = "127.0.0.1:" & DirectCast(l.LocalEndpoint, Net.IPEndPoint).Port
+                strSYSProxyUser = "meier"
+                strSYSProxyPassword = "geheim"
+                strSYSProxyAuthType = 1
+                strSYSUpdateGetFile = "http://update.renbedor.test/GetFile"
+                Klicken(f, "mnuHelpOnlineVerbindungtesten")
+                Assert.StartsWith("Die Verbindung zum RENBEDOR Server http://update.renbedor.test/GetFile wurde hergestellt.", w.Meldungen.Single())
+            Finally
+                strSYSProxyServer = ""
+                l.Stop()
+                f.Dispose()
+            End Try
         End Using
     End Sub
 

@@ -106,6 +106,7 @@ Public Class ProjekteTests
                      f.dgProjektDaten.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).Where(Function(r) r.Cells("ZWert").Text = "Z").
                         Select(Function(r) String.Join("|", r.Cells("Pos").Text, r.Cells("FPos").Text, r.Cells("Bezeichnung").Text, r.Cells("Pruefgut").Text)).ToArray())
         Assert.Equal(5, f.dgProjektDaten.Rows.Count)
+        Assert.Equal("Datensätze: 5", f.lblDatensaetze.Text)
         f.Dispose()
     End Sub
 
@@ -128,18 +129,22 @@ Public Class ProjekteTests
     End Sub
 
     <Fact>
-    Public Sub PrintConfigurationIsStoredPerWorkstation()
+    Public Sub PrintConfigurationIsStoredPerWorkstationAndCancelKeepsIt()
         Dim db As TestDb = T.Start(bolProjekt:=True)
         Dim f = Oeffne()
-        Using w As New DialogWaechter(Function(d)
-                                          Dim k = CType(d, LormeRex.frmPrintKonfiguration)
-                                          T.Aktiviere(k)
-                                          Gitter(k.dgPrintTabelleConfig).Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("strBezeichnung").Value) = "Prüfart").Cells("bolAnzeigen").Value = False
-                                          k.butWeiter.PerformClick()
-                                          Return True
-                                      End Function)
-            DialogWaechter.Klicken(f, "frmProjektEingabeMnuProjektDruckenConfig")
-        End Using
+        ' Prüfart unchecked, then Abbrechen (first) or Speichern.
+        For Each strKnopf As String In {"butTab1Abbruch", "butWeiter"}
+            Using w As New DialogWaechter(Function(d)
+                                              Dim k = CType(d, LormeRex.frmPrintKonfiguration)
+                                              T.Aktiviere(k)
+                                              Gitter(k.dgPrintTabelleConfig).Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("strBezeichnung").Value) = "Prüfart").Cells("bolAnzeigen").Value = False
+                                              DialogWaechter.Klicken(k, strKnopf)
+                                              Return True
+                                          End Function)
+                DialogWaechter.Klicken(f, "frmProjektEingabeMnuProjektDruckenConfig")
+            End Using
+            If strKnopf = "butTab1Abbruch" Then Assert.Empty(LormeRex.dsPrintTabelleConfig.Tables("tabPrintConfig").Select("bolAnzeigen = False"))
+        Next
         f.Dispose()
 
         Dim Anzeigen = Function(strArbeitsplatz As String)

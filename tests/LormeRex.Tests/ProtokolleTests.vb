@@ -53,12 +53,12 @@ Public Class ProtokolleTests
             Assert.Equal({"Anleitung.txt|txt|1 KB|05.04.2023", "Prüfprotokoll Fenster.pdf|pdf|5 KB|05.04.2023"}, zeilen)
             Assert.Equal("Datensätze: 2", f.lblDatensaetze.Text)
 
-            ' One file: copied, then opened with its program, which Mono without a desktop cannot.
+            ' One file: copied, then opened with its program through xdg-open.
             f.dgOrdner.Selected.Rows.Add(f.dgOrdner.Rows(0))
-            Try
+            Using x As New XdgOpenProtokoll()
                 DialogWaechter.Klicken(f, "butEditPruefbuchDaten")
-            Catch ex As System.ComponentModel.Win32Exception
-            End Try
+                Assert.Equal({Path.Combine(strZiel, "Anleitung.txt")}, x.Geoeffnet())
+            End Using
             Assert.Equal("Anleitung", File.ReadAllText(Path.Combine(strZiel, "Anleitung.txt")))
 
             ' An existing file is neither overwritten by the single copy nor by copying all.
