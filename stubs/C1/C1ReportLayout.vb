@@ -249,7 +249,9 @@ Namespace C1.C1Report
             Dim sf As New StringFormat()
             sf.Alignment = If(f.Align = FieldAlignEnum.RightTop, StringAlignment.Far, StringAlignment.Near)
             sf.LineAlignment = StringAlignment.Near
-            If Not f.WordWrap Then sf.FormatFlags = StringFormatFlags.NoWrap
+            ' Unclipped: libgdiplus clips to the field's box, and the dots of capital umlauts stand above it.
+            sf.FormatFlags = StringFormatFlags.NoClip
+            If Not f.WordWrap Then sf.FormatFlags = sf.FormatFlags Or StringFormatFlags.NoWrap
             sf.Trimming = StringTrimming.Word
             Return sf
         End Function

@@ -99,6 +99,7 @@ Public Class HauptTests
                 Assert.Equal(New Drawing.Rectangle(40, 30, 900, 700), f.Bounds)
             Finally
                 f.Dispose()
+                File.Delete(strSettings)
             End Try
         End Using
     End Sub

@@ -20,9 +20,20 @@ Public Class ProjekteTests
         Return f
     End Function
 
-    ''' <summary>Types strText into the filter box of column strKey, as a user does in the grid's filter row.</summary>
+    ''' <summary>Selects the editor's tab "Ergebnis Prüfbuch", as a user does.</summary>
+    Private Shared Sub ErgebnisZeigen(f As LormeRex.frmProjekteEingabe)
+        f.tabGesamt.Controls.OfType(Of TabControl).Single().SelectedIndex = 1
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Types strText into the filter box that stands over column strKey on the tab "Ergebnis Prüfbuch",
+    ''' as a user does in the grid's filter row.</summary>
     Private Shared Sub Filter(f As LormeRex.frmProjekteEingabe, strKey As String, strText As String)
-        f.dgProjektDaten.Controls.Find(strKey, True)(0).Text = strText
+        ErgebnisZeigen(f)
+        Dim rc As Drawing.Rectangle = Gitter(f.dgProjektDaten).GetColumnDisplayRectangle(Gitter(f.dgProjektDaten).Columns(strKey).Index, False)
+        Dim box As Control = f.dgProjektDaten.Controls.Find("FilterRow", True)(0).GetChildAtPoint(New Drawing.Point(rc.X + rc.Width \ 2, 5), GetChildAtPointSkip.Invisible)
+        Assert.Equal(strKey, box?.Name)
+        box.Text = strText
         Application.DoEvents()
     End Sub
 
@@ -107,6 +118,38 @@ Public Class ProjekteTests
                         Select(Function(r) String.Join("|", r.Cells("Pos").Text, r.Cells("FPos").Text, r.Cells("Bezeichnung").Text, r.Cells("Pruefgut").Text)).ToArray())
         Assert.Equal(5, f.dgProjektDaten.Rows.Count)
         Assert.Equal("Datensätze: 5", f.lblDatensaetze.Text)
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub FilterTypedIntoAColumnsBoxFiltersThatColumnAndCountsTheRows()
+        T.Start(bolProjekt:=True)
+        Dim f = Oeffne()
+        Filter(f, "Bezeichnung", "kl. 5")
+        Assert.Equal({"Aushub Kl. 5"}, f.dgProjektDaten.Rows.GetFilteredInNonGroupByRows().Select(Function(r) r.Cells("Bezeichnung").Text).ToArray())
+        Assert.Equal("Datensätze: 1", f.lblDatensaetze.Text)
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub RowDetailWindowShowsTheRowAndClosesWithItsBeendenButton()
+        T.Start(bolProjekt:=True)
+        Dim f = Oeffne()
+        Dim strGesehen As String = Nothing
+        Using w As New DialogWaechter(Function(d)
+                                          Dim e = CType(d, LormeRex.frmProjekteDatenEingabe)
+                                          ' The button must lie inside the window, the window has no other way to close.
+                                          Dim rc As New Drawing.Rectangle(e.PointToClient(e.butBeenden.Parent.PointToScreen(e.butBeenden.Location)), e.butBeenden.Size)
+                                          strGesehen = e.txtPruefgut.Text & "|" & e.ClientRectangle.Contains(rc)
+                                          e.butBeenden.PerformClick()
+                                          Return True
+                                      End Function)
+            ErgebnisZeigen(f)
+            ' A click on a cell selects its row.
+            Gitter(f.dgProjektDaten).CurrentCell = Gitter(f.dgProjektDaten).Rows(1).Cells("Pruefgut")
+            DialogWaechter.Klicken(f, "butEditProjektDaten")
+        End Using
+        Assert.Equal("Verdichtung|True", strGesehen)
         f.Dispose()
     End Sub
 

@@ -196,6 +196,7 @@ Namespace Infragistics.Win.UltraWinGrid
         Private _syncing As Boolean
         Private _writing As Boolean
         Private _dirty As Boolean
+        Private _filterOn As Boolean
 
         Public Event InitializeLayout As InitializeLayoutEventHandler
         Public Event InitializeRow As InitializeRowEventHandler
@@ -486,7 +487,8 @@ Namespace Infragistics.Win.UltraWinGrid
             _dgv.RowHeadersVisible = Pick(b.RowSelectors, o.RowSelectors) <> DefaultableBoolean.False
             Dim autoRows As Boolean = If(b.RowSizing <> RowSizing.Default, b.RowSizing, o.RowSizing) = RowSizing.AutoFree
             _dgv.AutoSizeRowsMode = If(autoRows, DataGridViewAutoSizeRowsMode.DisplayedCells, DataGridViewAutoSizeRowsMode.None)
-            _filterBar.Visible = Pick(b.AllowRowFiltering, o.AllowRowFiltering) = DefaultableBoolean.True
+            _filterOn = Pick(b.AllowRowFiltering, o.AllowRowFiltering) = DefaultableBoolean.True
+            _filterBar.Visible = _filterOn
             For Each ov As UltraGridOverride In New UltraGridOverride() {o, b}
                 If Not ov.RowAlternateAppearance.BackColor.IsEmpty Then _dgv.AlternatingRowsDefaultCellStyle.BackColor = ov.RowAlternateAppearance.BackColor
                 If Not ov.RowAppearance.BackColor.IsEmpty Then _dgv.RowsDefaultCellStyle.BackColor = ov.RowAppearance.BackColor
@@ -505,8 +507,9 @@ Namespace Infragistics.Win.UltraWinGrid
 
         ' ---- filtering ----
 
+        ''' <summary>Puts each filter box over its column; also while the grid is hidden (e.g. on an unselected tab).</summary>
         Friend Sub LayoutFilterBar()
-            If Not _filterBar.Visible Then Return
+            If Not _filterOn Then Return
             Dim x As Integer = If(_dgv.RowHeadersVisible, _dgv.RowHeadersWidth, 0) - _dgv.HorizontalScrollingOffset + 1
             Dim cols As New List(Of DataGridViewColumn)
             For Each c As DataGridViewColumn In _dgv.Columns
@@ -832,6 +835,9 @@ Namespace Infragistics.Win.UltraWinGrid
                 Return Not _gc.Visible
             End Get
             Set(value As Boolean)
+                ' Mono keeps a current cell in a hidden column and shows its editing control over a visible one.
+                Dim cur As DataGridViewCell = _grid.GridView.CurrentCell
+                If value AndAlso cur IsNot Nothing AndAlso cur.ColumnIndex = _gc.Index Then _grid.GridView.CurrentCell = Nothing
                 _gc.Visible = Not value
                 _grid.LayoutFilterBar()
             End Set

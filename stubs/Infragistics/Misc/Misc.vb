@@ -122,6 +122,13 @@ Namespace Infragistics.Win.Misc
             End Get
         End Property
 
+        ''' <summary>The ClientArea takes the panel's size at once, also while the designer has the layout
+        ''' suspended, so that its anchored controls keep their designer distances.</summary>
+        Protected Overrides Sub OnSizeChanged(e As EventArgs)
+            _clientArea.Bounds = DisplayRectangle
+            MyBase.OnSizeChanged(e)
+        End Sub
+
         Public Property Appearance As Appearance
             Get
                 If _appearance Is Nothing Then Me.Appearance = New Appearance()

@@ -26,6 +26,7 @@ Namespace Infragistics.Win.UltraWinToolbars
         Implements ISupportInitialize
 
         Private Const ButtonHeight As Integer = 66
+        Private Const SmallButtonHeight As Integer = ButtonHeight \ 3
         Private Const GroupHeight As Integer = ButtonHeight + 24
         Private Const RibbonHeight As Integer = GroupHeight + 32
 
@@ -152,6 +153,7 @@ Namespace Infragistics.Win.UltraWinToolbars
             Next
             host.Controls.Add(_content)
             host.Controls.Add(_strip)
+            AddHandler _content.SizeChanged, Sub(s As Object, e As EventArgs) UiRefresh()
             If _ribbon.Tabs.Any() Then host.Height = RibbonHeight
             UiRefresh()
         End Sub
@@ -170,7 +172,9 @@ Namespace Infragistics.Win.UltraWinToolbars
             Return btn
         End Function
 
-        ''' <summary>Pushes captions, images, Enabled/Visible and tab/group visibility to the UI and lays it out.</summary>
+        ''' <summary>Pushes captions, images, Enabled/Visible and tab/group visibility to the UI and lays it out.
+        ''' Groups that do not fit the ribbon's width shrink as a ribbon's do: first the tools not held Large on
+        ''' the ribbon, then all, become small buttons, three to a column.</summary>
         Friend Sub UiRefresh()
             If _content Is Nothing Then Return
             _content.Visible = _ribbon.Visible
@@ -180,35 +184,64 @@ Namespace Infragistics.Win.UltraWinToolbars
                 tab.Header.Text = If(tab.Caption, tab.Key)
                 tab.Header.Visible = tab.Visible
                 tab.Page.Visible = tab.Visible
-                Dim gx As Integer = 2
-                For Each grp As RibbonGroup In tab.Groups.List
-                    Dim box As GroupBox = grp.Box
-                    box.Text = grp.Caption
-                    Dim x As Integer = 6
-                    For Each btn As Button In box.Controls.OfType(Of Button)()
-                        Dim sp As SharedProps = DirectCast(btn.Tag, ToolBase).SharedProps
-                        btn.Text = If(sp.Caption, DirectCast(btn.Tag, ToolBase).Key)
-                        btn.Image = ToolImage(sp)
-                        btn.Enabled = sp.Enabled
-                        btn.Visible = sp.Visible
-                        If sp.Visible Then
-                            Dim w As Integer = Math.Max(64, TextRenderer.MeasureText(btn.Text, btn.Font).Width + 12)
-                            btn.SetBounds(x, 18, w, ButtonHeight)
-                            x += w + 2
-                        End If
+                For level As Integer = 0 To 2
+                    Dim gx As Integer = 2
+                    For Each grp As RibbonGroup In tab.Groups.List
+                        Dim bw As Integer = LayoutGroup(grp, level)
+                        grp.Box.SetBounds(gx, 2, bw, GroupHeight)
+                        grp.Box.Visible = grp.Visible
+                        If grp.Visible Then gx += bw + 4
                     Next
-                    Dim bw As Integer = Math.Max(x + 4, TextRenderer.MeasureText(If(grp.Caption, ""), box.Font).Width + 20)
-                    box.SetBounds(gx, 2, bw, GroupHeight)
-                    box.Visible = grp.Visible
-                    If grp.Visible Then gx += bw + 4
+                    If gx <= _content.ClientSize.Width Then Exit For
                 Next
             Next
             If _ribbon.Chosen IsNot Nothing Then UiSelectTab(_ribbon.Chosen)
             If _current Is Nothing OrElse Not _current.Visible Then UiSelectTab(_ribbon.Tabs.FirstOrDefault(Function(t) t.Visible))
         End Sub
 
-        Private Shared Function ToolImage(sp As SharedProps) As Image
-            If sp.AppearancesLarge.Appearance IsNot Nothing AndAlso sp.AppearancesLarge.Appearance.ImageAsImage IsNot Nothing Then
+        ''' <summary>Lays out the buttons of a group and returns its width. level 0: all large; 1: tools not held
+        ''' Large are small; 2: all small.</summary>
+        Private Function LayoutGroup(grp As RibbonGroup, level As Integer) As Integer
+            Dim box As GroupBox = grp.Box
+            box.Text = grp.Caption
+            Dim x As Integer = 6
+            Dim row As Integer = 0
+            Dim colWidth As Integer = 0
+            For Each btn As Button In box.Controls.OfType(Of Button)()
+                Dim tool As ToolBase = DirectCast(btn.Tag, ToolBase)
+                Dim sp As SharedProps = tool.SharedProps
+                Dim small As Boolean = level = 2 OrElse (level = 1 AndAlso tool.InstanceProps.MinimumSizeOnRibbon <> RibbonToolSize.Large)
+                btn.Text = If(sp.Caption, tool.Key)
+                btn.Image = ToolImage(sp, small)
+                btn.TextImageRelation = If(small, TextImageRelation.ImageBeforeText, TextImageRelation.ImageAboveText)
+                btn.ImageAlign = If(small, ContentAlignment.MiddleLeft, ContentAlignment.TopCenter)
+                btn.TextAlign = If(small, ContentAlignment.MiddleLeft, ContentAlignment.BottomCenter)
+                btn.Enabled = sp.Enabled
+                btn.Visible = sp.Visible
+                If Not sp.Visible Then Continue For
+                Dim w As Integer = TextRenderer.MeasureText(btn.Text, btn.Font).Width + 12
+                If small Then
+                    If btn.Image IsNot Nothing Then w += btn.Image.Width + 4
+                    If row = 3 Then
+                        x += colWidth + 2 : row = 0 : colWidth = 0
+                    End If
+                    btn.SetBounds(x, 18 + row * SmallButtonHeight, w, SmallButtonHeight)
+                    colWidth = Math.Max(colWidth, w) : row += 1
+                Else
+                    If row > 0 Then
+                        x += colWidth + 2 : row = 0 : colWidth = 0
+                    End If
+                    w = Math.Max(64, w)
+                    btn.SetBounds(x, 18, w, ButtonHeight)
+                    x += w + 2
+                End If
+            Next
+            If row > 0 Then x += colWidth + 2
+            Return Math.Max(x + 4, TextRenderer.MeasureText(If(grp.Caption, ""), box.Font).Width + 20)
+        End Function
+
+        Private Shared Function ToolImage(sp As SharedProps, small As Boolean) As Image
+            If Not small AndAlso sp.AppearancesLarge.Appearance IsNot Nothing AndAlso sp.AppearancesLarge.Appearance.ImageAsImage IsNot Nothing Then
                 Return sp.AppearancesLarge.Appearance.ImageAsImage
             End If
             If sp.AppearancesSmall.Appearance IsNot Nothing Then Return sp.AppearancesSmall.Appearance.ImageAsImage
