@@ -164,45 +164,17 @@ Public Class HauptTests
         End Using
     End Sub
 
-    ''' <summary>A proxy on a free port of 127.0.0.1 that asks for Basic credentials and answers 200 once it has them.</summary>
-    Private Shared Function BasicProxy(ByVal strAnmeldung As String) As Net.Sockets.TcpListener
-        Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        l.Start()
-        Dim strErwartet As String = "Proxy-Authorization: Basic " & Convert.ToBase64String(Text.Encoding.ASCII.GetBytes(strAnmeldung))
-        Dim proxy As New Threading.Thread(
-            Sub()
-                Try
-                    Do
-                        Using c As Net.Sockets.TcpClient = l.AcceptTcpClient(), s As Stream = c.GetStream(), r As New StreamReader(s, Text.Encoding.ASCII)
-                            Dim kopf As New List(Of String)
-                            Dim strZeile As String = r.ReadLine()
-                            Do Until String.IsNullOrEmpty(strZeile)
-                                kopf.Add(strZeile)
-                                strZeile = r.ReadLine()
-                            Loop
-                            Dim strAntwort As String = If(kopf.Contains(strErwartet), "HTTP/1.0 200 OK", "HTTP/1.0 407 Proxy Authentication Required" & vbCrLf & "Proxy-Authenticate: Basic realm=""test""")
-                            Dim b As Byte() = Text.Encoding.ASCII.GetBytes(strAntwort & vbCrLf & "Content-Length: 0" & vbCrLf & vbCrLf)
-                            s.Write(b, 0, b.Length)
-                        End Using
-                    Loop
-                Catch ex As Exception
-                    ' The listener was stopped.
-                End Try
-            End Sub) With {.IsBackground = True}
-        proxy.Start()
-        Return l
-    End Function
-
     <Fact>
     Public Sub Online_Verbindung_testen_meldet_sich_mit_Basic_beim_Proxy_an()
         Dim geoeffnet As New List(Of String)
-        Dim l As Net.Sockets.TcpListener = BasicProxy("meier:geheim")
+        Dim l As Net.Sockets.TcpListener = BasicProxy.Starten("meier:geheim")
         Using w As New DialogWaechter(Function(d) Assistent(d, geoeffnet))
             Dim f As frmHaupt = HauptStarten(NeuerOrdner())
             Try
                 strSYSProxyServer = "127.0.0.1:" & DirectCast(l.LocalEndpoint, Net.IPEndPoint).Port
                 strSYSProxyUser = "meier"
                 strSYSProxyPassword = "geheim"
+                strSYSProxyDomain = ""
                 strSYSProxyAuthType = 1
                 strSYSUpdateGetFile = "http://update.renbedor.test/GetFile"
                 Klicken(f, "mnuHelpOnlineVerbindungtesten")

@@ -73,8 +73,10 @@ Public Class ProtokolleTests
         End Using
     End Sub
 
-    <Fact>
-    Public Sub UpdateAgainstTheStandInServerShowsTheRefusalAndKeepsTheFolder()
+    <Theory>
+    <InlineData(False)>
+    <InlineData(True)>
+    Public Sub UpdateAgainstTheStandInServerShowsTheRefusalAndKeepsTheFolder(bolProxy As Boolean)
         Dim strOrdner As String = ProtokollOrdner()
         Dim inhalt = Function() Directory.GetFiles(strOrdner).Select(Function(s) Path.GetFileName(s) & ":" & New FileInfo(s).Length).OrderBy(Function(s) s).ToArray()
         Dim vorher As String() = inhalt()
@@ -87,11 +89,22 @@ Public Class ProtokolleTests
         Dim server As Process = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(Path.GetDirectoryName(GetType(ProtokolleTests).Assembly.Location), "DownloadServer.exe") & """ " & intPort) With {
             .UseShellExecute = False, .RedirectStandardOutput = True})
         Dim alterProxy As IWebProxy = WebRequest.DefaultWebProxy
+        Dim proxy As Sockets.TcpListener = Nothing
         Try
             Assert.Contains("DownloadServer", server.StandardOutput.ReadLine())
             WebRequest.DefaultWebProxy = New WebProxy()
             LormeRex.strSYSProxyServer = ""
             LormeRex.strSYSUpdateGetFile = "http://127.0.0.1:" & intPort & "/"
+            If bolProxy Then
+                ' Through a proxy that asks for Basic credentials and answers with the server's refusal itself.
+                proxy = BasicProxy.Starten("meier:geheim", "IDDocu: " & LormeRex.strClientInfoEncrypt("FEHLER") & vbCrLf)
+                LormeRex.strSYSProxyServer = "127.0.0.1:" & DirectCast(proxy.LocalEndpoint, IPEndPoint).Port
+                LormeRex.strSYSProxyUser = "meier"
+                LormeRex.strSYSProxyPassword = "geheim"
+                LormeRex.strSYSProxyDomain = ""
+                LormeRex.strSYSProxyAuthType = 1
+                LormeRex.strSYSUpdateGetFile = "http://update.renbedor.test/GetFile"
+            End If
 
             ' The update dialog: Weiter starts the download; after the refusal, Abbrechen closes it.
             Dim w As DialogWaechter = Nothing
@@ -101,7 +114,7 @@ Public Class ProtokolleTests
                                        If u Is Nothing Then Return False
                                        If u.butWeiter.Visible Then
                                            u.butWeiter.PerformClick()
-                                       ElseIf w.Meldungen.Count > 0 AndAlso Not u.BackgroundWorker1.IsBusy Then
+                                       ElseIf (w.Meldungen.Count > 0 OrElse u.lblNachrichten.Text.Contains("nicht abgeschlossen")) AndAlso Not u.BackgroundWorker1.IsBusy Then
                                            bolAbbruchSichtbar = u.butAbbruch.Visible
                                            u.butAbbruch.PerformClick()
                                        End If
@@ -119,6 +132,8 @@ Public Class ProtokolleTests
             Assert.Equal(vorher, inhalt())
         Finally
             WebRequest.DefaultWebProxy = alterProxy
+            LormeRex.strSYSProxyServer = ""
+            proxy?.Stop()
             server.Kill()
             server.WaitForExit()
         End Try
