@@ -21,7 +21,8 @@ Public Class BasicProxy
                             Loop
                             ' The body is read, so that closing does not reset the connection.
                             Dim strLaenge As String = kopf.Find(Function(k) k.StartsWith("Content-Length: "))
-                            If strLaenge IsNot Nothing Then r.ReadBlock(New Char(CInt(strLaenge.Substring(16)) - 1) {}, 0, CInt(strLaenge.Substring(16)))
+                            Dim intLaenge As Integer = If(strLaenge Is Nothing, 0, CInt(strLaenge.Substring(16)))
+                            r.ReadBlock(New Char(intLaenge) {}, 0, intLaenge)
                             Dim strAntwort As String = If(kopf.Contains(strErwartet), "HTTP/1.0 200 OK" & vbCrLf & strKopf, "HTTP/1.0 407 Proxy Authentication Required" & vbCrLf & "Proxy-Authenticate: Basic realm=""test""" & vbCrLf)
                             Dim b As Byte() = Text.Encoding.ASCII.GetBytes(strAntwort & "Content-Length: 0" & vbCrLf & vbCrLf)
                             s.Write(b, 0, b.Length)
