@@ -24,8 +24,9 @@ results="${LRX_ARTIFACTS:-.}/TestResults.xml"
 rm -f "$results"
 status=0
 # A test that hangs ends the run after 40 minutes instead of holding it.
+# -noappdomain: no test AppDomain is unloaded at the end, so the runner ends when the tests end.
 MONO_IOMAP=all timeout 2400 xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" \
-    "$out/LormeRex.Tests.dll" -noshadow -parallel none -xml "$results" "$@" || status=$?
+    "$out/LormeRex.Tests.dll" -noshadow -noappdomain -parallel none -xml "$results" "$@" || status=$?
 passed=$(grep -o 'passed="[0-9]*"' "$results" | head -1 | grep -o '[0-9]*' || echo 0)
 failed=$(grep -o 'failed="[0-9]*"' "$results" | head -1 | grep -o '[0-9]*' || echo 0)
 echo "$passed passed, $failed failed"
