@@ -22,10 +22,13 @@ packages=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //'
 runner="$packages/xunit.runner.console/2.9.3/tools/net452/xunit.console.exe"
 results="${LRX_ARTIFACTS:-.}/TestResults.xml"
 rm -f "$results"
+# A home folder of their own for each run, so nothing Mono's Windows Forms kept (~/.mono) reaches the tests.
+testhome=$(mktemp -d)
+trap 'rm -rf "$testhome"' EXIT
 status=0
 # A test that hangs ends the run after 40 minutes instead of holding it.
 # -noappdomain: no test AppDomain is unloaded at the end, so the runner ends when the tests end.
-MONO_IOMAP=all timeout 2400 xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" \
+MONO_IOMAP=all timeout 2400 xvfb-run -a -s "-screen 0 1280x1024x24" env HOME="$testhome" mono "$runner" \
     "$out/LormeRex.Tests.dll" -noshadow -noappdomain -parallel none -xml "$results" "$@" || status=$?
 passed=$(grep -o 'passed="[0-9]*"' "$results" | head -1 | grep -o '[0-9]*' || echo 0)
 failed=$(grep -o 'failed="[0-9]*"' "$results" | head -1 | grep -o '[0-9]*' || echo 0)
