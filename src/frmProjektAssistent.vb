@@ -96,7 +96,7 @@ Public Class frmProjektAssistent
             txtONLVDatenPfad.Refresh()
 
             ' The search button stays hidden from here on, so each form instance handles one file.
-            ' FindPruefbuch relies on this, because every outcome sets c_XMLXSDValidieren to
+            ' FindPruefbuch relies on this, because its failure outcomes set c_XMLXSDValidieren to
             ' Nothing.
             butONLVDatenSuchen.Visible = False
             System.Windows.Forms.Application.DoEvents()
@@ -242,12 +242,12 @@ Public Class frmProjektAssistent
             If IsNothing(myNodeTest) = False Then
                 strTestName = myNodeTest.Name
                 If strTestName <> "" Then
-                    ' A prefixed root name such as "a:b" gives the prefix "a:", which is put in
-                    ' front of every local name compared below. An unprefixed root gives "".
+                    ' A prefixed root name such as "a:b" gives the prefix "a:", lowercased like the
+                    ' names compared below, which it is put in front of. An unprefixed root gives "".
                     strSplitTest = strTestName.Split(":")
                     If strSplitTest.Length > 1 Then
                         If strSplitTest(0).ToString <> "" Then
-                            strNSNamePrefix = strSplitTest(0) & ":"
+                            strNSNamePrefix = strSplitTest(0).ToLower & ":"
                         End If
                     End If
                 End If
@@ -363,8 +363,9 @@ Public Class frmProjektAssistent
             strOrdnungszahl = ""
             strUeberschrift = ""
             strTagText = ""
+            myOGNodeList = Nothing
 
-            If myHGNode.Name = strNamespaceName & "hg" Then
+            If myHGNode.Name.ToLower = strNamespaceName & "hg" Then
                 myAttribut = myHGNode.Attributes
                 For Each myAttributPos In myAttribut
                     If myAttributPos.Name = "nr" Then
@@ -378,7 +379,7 @@ Public Class frmProjektAssistent
                         myOGNodeList = myNode.ChildNodes
                     End If
                 Next
-                If strOrdnungszahl <> "" Then
+                If strOrdnungszahl <> "" And IsNothing(myOGNodeList) = False Then
                     CheckOGDaten(myDocument, myOGNodeList, strNamespaceName, strLBKennung, strVersionsnummer)
                 End If
 
@@ -414,7 +415,7 @@ Public Class frmProjektAssistent
             strUeberschrift = ""
             strTagText = ""
 
-            If myOGNode.Name = strNamespaceName & "og" Then
+            If myOGNode.Name.ToLower = strNamespaceName & "og" Then
                 myAttribut = myOGNode.Attributes
                 For Each myAttributPos In myAttribut
                     If myAttributPos.Name = "nr" Then
@@ -478,9 +479,8 @@ Public Class frmProjektAssistent
 
         If myPruefbuchdetail.strMeldung <> "" Then
             'Fehler
-            Call ClearVariable()
             strGefunden = strGefunden & "Die Prüfbuch-Daten konnten nicht gelesen werden." & vbNewLine
-            c_XMLXSDValidieren = Nothing
+            c_XMLXSDValidieren.SetNothing()
             Me.txtTab1Meldung.Text = strGefunden
             Me.Cursor = Cursors.Default
             Exit Sub
@@ -491,10 +491,9 @@ Public Class frmProjektAssistent
                 strGefunden = strGefunden & "Die Validierung gegen das Prüfbuch-Schema war erfolgreich." & vbNewLine
             Else
                 'Fehler
-                ClearVariable()
                 strGefunden = strGefunden & "Die Validierung gegen das Prüfbuch-Schema war NICHT erfolgreich." & vbNewLine
                 strGefunden = strGefunden & c_XMLXSDValidieren.Meldung & vbNewLine
-                c_XMLXSDValidieren = Nothing
+                c_XMLXSDValidieren.SetNothing()
                 Me.txtTab1Meldung.Text = strGefunden
                 Me.Cursor = Cursors.Default
                 Exit Sub
@@ -561,9 +560,6 @@ Public Class frmProjektAssistent
 
             aktProjektDetail.strMeldung = ""
 
-            ' This must run after the Base64 data has been copied into aktProjektDetail. The
-            ' project keeps the file contents while the form fields are cleared.
-            Call ClearVariable()
             strGefunden = vbNewLine & strGefunden & vbNewLine
             If bolOGOhneLBZu6Vorgefunden = True Then
                 strGefunden = strGefunden & "In der ausgewählten Datei wurden OG Daten gefunden, welche nicht der FSV-VI zugeordnet sind." & vbNewLine & "Diese Datenbereiche wurden nicht importiert!" & vbNewLine & vbNewLine
@@ -571,9 +567,9 @@ Public Class frmProjektAssistent
             strGefunden = strGefunden & "Die ausgewählte Datei kann als neues Projekt abgespeichert werden." & vbNewLine & vbNewLine & "Drücken Sie den Button [Weiter] um das Projekt zu speichern."
             Me.butWeiter.Visible = True
 
-            ' Set to Nothing on success as well. MakeDatenComplete cannot run again on this form
-            ' instance without a new clsXMLXSDValidieren.
-            c_XMLXSDValidieren = Nothing
+            ' The file data and the validator stay, so MakeDatenComplete can run again for another
+            ' book.
+            c_XMLXSDValidieren.SetNothing()
             Me.txtTab1Meldung.Text &= strGefunden
         End If
 
@@ -708,12 +704,14 @@ Public Class frmProjektAssistent
             myOleDbCommandBuilder.Dispose()
             myOleDbDataAdapter.Dispose()
             dtTemp.Dispose()
+            Datenschreiben = True
 
             ' Detail rows are written only when both the export positions and the inspection-book
-            ' data exist. They use the still-open connection, which is closed only at Ende.
+            ' data exist. They use the still-open connection, which is closed only at Ende. A
+            ' failed write returns False.
             If IsNothing(aktProjektDetail.dtDatenExport) = False Then
                 If IsNothing(aktProjektDetail.dtDatenPruefbuch) = False Then
-                    Call DatenschreibenProjektDaten(myConnUserData)
+                    Datenschreiben = DatenschreibenProjektDaten(myConnUserData)
                 End If
             End If
 
@@ -727,9 +725,8 @@ Ende:
         myConnUserData.Close()
         myConnUserData.Dispose()
 
-        ' Every path through Ende returns True, even when the Catch above has shown an exception.
-        ' Only a failed Open skips to Fehler and returns False.
-        Datenschreiben = True
+        ' True only when the Try above ran through; after an exception shown by the Catch, or a
+        ' failed Open that skips to Fehler, the result stays False.
 Fehler:
     End Function
 
@@ -890,11 +887,11 @@ Fehler:
             myOleDbCommandBuilder.Dispose()
             myOleDbDataAdapter.Dispose()
             dtTempProjektDatenPruefbuch.Dispose()
+            DatenschreibenProjektDaten = True
 
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
-        DatenschreibenProjektDaten = True
 
     End Function
 

@@ -21,8 +21,8 @@ Public Class frmProjektAssistentChange
 	Private bolDeAktivierung As Boolean = False
 
 	''' <summary>
-	''' Base64 tender data as read from staProjekte; ClearVariable empties it after validation or on
-	''' failure.
+	''' Base64 tender data as read from staProjekte; ClearVariable empties it when no logbook can be
+	''' matched. It stays for every version picked in the selection list.
 	''' </summary>
 	Private strXMLONLVDatenBase64 As String = ""
 	Private strONLVNamespaceUri As String = ""
@@ -302,13 +302,14 @@ Public Class frmProjektAssistentChange
 		Dim strMeldung As String = ""
 		Dim objPruefbuch As modPruefbuchDaten.PruefbuchDetail
 
+		' Hidden until this pick succeeds, so a failed pick never saves an earlier one.
+		Me.butWeiter.Visible = False
 		objPruefbuch = modPruefbuchDaten.GetPruefbuch(strIDPruefbuch)
 
 
 		If objPruefbuch.strMeldung <> "" Then
-			Call ClearVariable()
 			strMeldung = strMeldung & "Die Prüfbuch-Daten konnten nicht gelesen werden." & vbNewLine
-			c_XMLXSDValidieren = Nothing
+			c_XMLXSDValidieren.SetNothing()
 			Me.txtTab1Meldung.Text = strMeldung
 			Me.Cursor = System.Windows.Forms.Cursors.Default
 			Exit Sub
@@ -317,10 +318,9 @@ Public Class frmProjektAssistentChange
 		If c_XMLXSDValidieren.validateXML(strXMLONLVDatenBase64, objPruefbuch.ONLVSchemaBase64) = True Then
       strMeldung = strMeldung & "Die Validierung gegen das Prüfbuch-Schema war erfolgreich." & vbNewLine
     Else
-      Call ClearVariable()
 			strMeldung = strMeldung & "Die Validierung gegen das Prüfbuch-Schema war NICHT erfolgreich." & vbNewLine
       strMeldung = strMeldung & c_XMLXSDValidieren.Meldung & vbNewLine
-			c_XMLXSDValidieren = Nothing
+			c_XMLXSDValidieren.SetNothing()
       Me.txtTab1Meldung.Text = strMeldung
       Me.Cursor = System.Windows.Forms.Cursors.Default
       Exit Sub
@@ -386,9 +386,6 @@ Public Class frmProjektAssistentChange
     Me.aktProjektDetail.strMeldung = ""
 
 
-    ' aktProjektDetail must be filled before this call, because ClearVariable empties the Base64
-    ' data and the namespace copied into it.
-    Call ClearVariable()
     strMeldung = vbNewLine & strMeldung & vbNewLine
 
     If bolOBBWTNgefunden = True Then
@@ -401,7 +398,8 @@ Public Class frmProjektAssistentChange
 
     Me.butWeiter.Visible = True
 
-    c_XMLXSDValidieren = Nothing
+    ' The file data and the validator stay, so another version can be picked and checked.
+    c_XMLXSDValidieren.SetNothing()
     ' Appends to the text set by FindPruefbuch, so the selection hint stays above this result. The
     ' failure paths above replace the text instead.
     Me.txtTab1Meldung.Text &= strMeldung
@@ -518,13 +516,15 @@ Public Class frmProjektAssistentChange
         myDataAdapter.Dispose()
 
         dtData.Dispose()
+        Datenschreiben = True
 
         ' Derived rows are written only when both the tender positions and the logbook data are
-        ' present.
+        ' present. The rows of the old logbook go first; a failed write returns False.
         If Not IsNothing(Me.aktProjektDetail.dtDatenExport) = True Then
 				If IsNothing(Me.aktProjektDetail.dtDatenPruefbuch) = False Then
 					' ***** Daten in ProjektAusschreibung schreiben *****
-					Call DatenschreibenProjektDaten(myConnData)
+					Call DatenloeschenProjekteDatenExport(myConnData)
+					Datenschreiben = DatenschreibenProjektDaten(myConnData)
 				End If
 			End If
       End If
@@ -535,7 +535,6 @@ Public Class frmProjektAssistentChange
 
     myConnData.Close()
     myConnData.Dispose()
-    Datenschreiben = True
   End Function
 
   Private Function DatenloeschenProjekteDatenExport(ByRef myConnData As OleDb.OleDbConnection) As Boolean
@@ -704,11 +703,11 @@ Public Class frmProjektAssistentChange
       myCommandBuilder.Dispose()
       myDataAdapter.Dispose()
       dtData.Dispose()
+      DatenschreibenProjektDaten = True
 
     Catch Ex As Exception
       MsgBox(Ex.Message)
     End Try
-    DatenschreibenProjektDaten = True
 
   End Function
 

@@ -216,10 +216,8 @@ Module modProjektDaten
                     Dim myTmpA() As String = strXMLSecondChildName.Split(CType(":", Char))
                     If myTmpA.Length > 1 Then
                         If Not myTmpA(0).ToString = "" Then
-                            ' The prefix keeps its original case, but child names are lowercased
-                            ' before comparison. The two match only when the prefix in the file is
-                            ' already lowercase.
-                            strNodeNameInNamespace = myTmpA(0) & ":"
+                            ' Lowercased like the child names it is compared with.
+                            strNodeNameInNamespace = myTmpA(0).ToLower & ":"
                         End If
                     End If
                 End If
@@ -329,7 +327,7 @@ Module modProjektDaten
                     Dim myTmpA() As String = strXMLSecondChildName.Split(CType(":", Char))
                     If myTmpA.Length > 1 Then
                         If Not myTmpA(0).ToString = "" Then
-                            strNodeNameInNamespace = myTmpA(0) & ":"
+                            strNodeNameInNamespace = myTmpA(0).ToLower & ":"
                         End If
                     End If
                 End If
@@ -533,7 +531,7 @@ Module modProjektDaten
                     Dim myTmpA() As String = strXMLSecondChildName.Split(CType(":", Char))
                     If myTmpA.Length > 1 Then
                         If Not myTmpA(0).ToString = "" Then
-                            strNodeNameInNamespace = myTmpA(0) & ":"
+                            strNodeNameInNamespace = myTmpA(0).ToLower & ":"
                         End If
                     End If
                 End If

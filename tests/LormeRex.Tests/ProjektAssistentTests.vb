@@ -16,10 +16,12 @@ Public Class ProjektAssistentTests
         Return f
     End Function
 
-    <Fact>
-    Public Sub MakesAProjectWithTheMatchingPruefbuchRowsFolgepositionenIncluded()
+    <Theory>
+    <InlineData("")>
+    <InlineData("ONLV")>
+    Public Sub MakesAProjectWithTheMatchingPruefbuchRowsFolgepositionenIncluded(strPrefix As String)
         Dim db As TestDb = T.Start()
-        Dim f = Waehle(db, T.Onlv())
+        Dim f = Waehle(db, T.Onlv(prefix:=strPrefix))
         Assert.Contains("Es wurde das gültige Prüfbuch FSV-Prüfbuch 6 zugeordnet.", f.txtTab1Meldung.Text)
         Assert.Contains("Die Validierung gegen das Prüfbuch-Schema war erfolgreich.", f.txtTab1Meldung.Text)
 
@@ -49,5 +51,52 @@ Public Class ProjektAssistentTests
         ' Only a partly taken file can still be saved.
         Assert.Equal(bolFremdeOG, f.butWeiter.Visible)
         f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub AProjectThatCannotBeStoredKeepsTheWizardOpen()
+        Dim db As TestDb = T.Start()
+        Dim f = Waehle(db, T.Onlv())
+        db.Exec(True, "CREATE TRIGGER gesperrt BEFORE INSERT ON staProjekte BEGIN SELECT RAISE(ABORT, 'gesperrt'); END")
+        Using w As New DialogWaechter()
+            f.butWeiter.PerformClick()
+            Assert.Single(w.Meldungen)
+        End Using
+        Assert.False(f.IsDisposed)
+        Assert.False(f.aktBOLGeaendert)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ChangingTheBookReplacesTheProjectRowsAfterAFailedSaveAndASecondPick()
+        Dim db As TestDb = T.Start(bolProjekt:=True)
+        For Each strID In {"PB7", "PB8"}
+            db.AddPruefbuch(strID, "Prüfbuch " & strID, strSchemaBase64:=T.XsdBase64, strNamespace:=T.Ns)
+            db.AddPruefbuchDaten(strID, "12", "03", "01", "B", "Nachweis " & strID)
+        Next
+        db.AddPruefbuchDaten("PB7", "12", "03", "02", "", "Ebenheit")
+        LormeRex.MakeStart()
+        Dim f As New LormeRex.frmProjektAssistentChange With {.aktSTRIDProjekt = "P1"}
+        f.Show()
+        T.Aktiviere(f)
+        Dim cmb = CType(f.Controls.Find("cmbIDPruefbuch", True)(0), ComboBox)
+        cmb.SelectedIndex = cmb.FindStringExact("Prüfbuch PB8")
+        cmb.SelectedIndex = cmb.FindStringExact("Prüfbuch PB7")
+        Assert.True(f.butWeiter.Visible)
+
+        db.Exec(True, "CREATE TRIGGER gesperrt BEFORE UPDATE ON staProjekte BEGIN SELECT RAISE(ABORT, 'gesperrt'); END")
+        Using w As New DialogWaechter()
+            f.butWeiter.PerformClick()
+            Assert.Single(w.Meldungen)
+            Assert.False(f.IsDisposed)
+            db.Exec(True, "DROP TRIGGER gesperrt")
+            f.butWeiter.PerformClick()
+            Assert.Single(w.Meldungen)
+        End Using
+        Assert.True(f.aktBOLGeaendert)
+        Assert.Equal("PB7", db.Query(True, "SELECT IDPruefbuch FROM staProjekte").Rows(0)(0))
+        Assert.Equal({"01|B|Nachweis PB7", "02||Ebenheit"},
+                     db.Query(True, "SELECT * FROM staProjekteDaten ORDER BY Pos, FPos").Rows.Cast(Of DataRow).
+                        Select(Function(r) String.Join("|", r("Pos"), r("FPos"), r("Pruefgut"))).ToArray())
     End Sub
 End Class

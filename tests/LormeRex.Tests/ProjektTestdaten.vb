@@ -15,8 +15,10 @@ Public Class ProjektTestdaten
 
     Private Const Lb As String = "<lb><lbkennung>FSV-VI</lbkennung><versionsnummer>6</versionsnummer></lb>"
 
-    ''' <summary>OG 01 (FSV-VI 6): LG 12, ULG 03, position 01 with Folgepositionen A and B, position 02 undivided.</summary>
-    Public Shared Function Onlv(Optional ns As String = ProjektTestdaten.Ns, Optional mengeA As String = "120.00", Optional weitereOG As String = "") As String
+    ''' <summary>OG 01 (FSV-VI 6): LG 12, ULG 03, position 01 with Folgepositionen A and B, position 02 undivided;
+    ''' with a prefix, every element is written with it.</summary>
+    Public Shared Function Onlv(Optional ns As String = ProjektTestdaten.Ns, Optional mengeA As String = "120.00", Optional weitereOG As String = "", Optional prefix As String = "") As String
+        If prefix <> "" Then Return Text.RegularExpressions.Regex.Replace(Onlv(ns, mengeA, weitereOG), "<(/?)(?=[a-z])", "<$1" & prefix & ":").Replace("xmlns=", "xmlns:" & prefix & "=")
         Return "<?xml version=""1.0"" encoding=""utf-8""?><onlv xmlns=""" & ns & """><ausschreibungs-lv>" &
             "<kenndaten><lvcode>A1</lvcode><vorhaben>Umfahrung Testdorf</vorhaben></kenndaten>" &
             "<gliederung-og><og-liste><og nr=""01""><ueberschrift>Verkehrsbau</ueberschrift>" & Lb &
