@@ -91,6 +91,8 @@ Public Class frmPrintKonfiguration
             cmSQL.Dispose()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "RENBEDOR Prüfbuch")
+            cnWrite.Dispose()
+            Exit Function
         Finally
             daSQL.Dispose()
             cmSQL.Dispose()
@@ -125,14 +127,13 @@ Public Class frmPrintKonfiguration
             DTSQL.AcceptChanges()
             CB.Dispose()
             daSQL.Dispose()
+            Datenschreiben = True
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "RENBEDOR Prüfbuch")
         End Try
         cnWrite.Close()
         cnWrite.Dispose()
         DTSQL.Dispose()
-
-        Datenschreiben = True
     End Function
 
     Public Sub New()

@@ -141,7 +141,7 @@ Partial Public Class frmProjekteEingabe
     Private Sub MergeDatenZusatz()
 
         'Zuerst die Zusatzzeilen von den Pflichtdaten trennen
-        Dim drgefZeilen As DataRow() = dsProjektDaten.Tables("staProjekteDaten").Select("bolZWert=1")
+        Dim drgefZeilen As DataRow() = dsProjektDaten.Tables("staProjekteDaten").Select("bolZWert=True")
 
         Dim drOriginalDaten As DataRow
 

@@ -514,10 +514,10 @@ Partial Public Class frmProjekteEingabe
 
         Catch ex As Exception
             MsgBox(ex.Message)
+        Finally
+            myConnUserData.Close()
+            myConnUserData.Dispose()
         End Try
-
-        myConnUserData.Close()
-        myConnUserData.Dispose()
     End Function
 #End Region
 

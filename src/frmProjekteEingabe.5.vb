@@ -127,8 +127,7 @@ Partial Public Class frmProjekteEingabe
     ''' Writes every row of staProjekteDaten to the database according to its Status: "Gelöscht",
     ''' "Neu" or "Bearbeitet". Rows with any other status are skipped. myConnUserData must be open.
     ''' Rows are written one at a time without a transaction, so an exception stops the remaining
-    ''' rows while earlier writes stay. The result is True after the Try block even when an
-    ''' exception was shown.
+    ''' rows while earlier writes stay. The result is True only when every row was written.
     ''' </summary>
     Private Function DatenschreibenProjektDaten() As Boolean
 
@@ -215,8 +214,6 @@ Partial Public Class frmProjekteEingabe
                     drNeu("Hilfsmittel") = drow("Hilfsmittel")
                     drNeu("Dokumentation") = drow("Dokumentation")
                     drNeu("Bemerkung") = drow("Bemerkung")
-                    drNeu("Importiert") = drow("Importiert")
-                    drNeu("Validieren") = drow("Validieren")
                     drNeu("Aenderung") = drow("Aenderung")
                     drNeu("AenderungVon") = drow("AenderungVon")
                     drNeu.EndEdit()
@@ -280,8 +277,6 @@ Partial Public Class frmProjekteEingabe
                     drNeu("Hilfsmittel") = drow("Hilfsmittel")
                     drNeu("Dokumentation") = drow("Dokumentation")
                     drNeu("Bemerkung") = drow("Bemerkung")
-                    drNeu("Importiert") = drow("Importiert")
-                    drNeu("Validieren") = drow("Validieren")
                     drNeu("Aenderung") = drow("Aenderung")
                     drNeu("AenderungVon") = drow("AenderungVon")
                     drNeu.EndEdit()
@@ -304,12 +299,11 @@ Partial Public Class frmProjekteEingabe
                     myComm.Dispose()
                 End If
             Next
+            DatenschreibenProjektDaten = True
 
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
-
-        DatenschreibenProjektDaten = True
 
     End Function
 
@@ -413,7 +407,7 @@ Partial Public Class frmProjekteEingabe
             Try
 
                 ' The main window stays disabled while loading and is enabled again after the
-                ' outer Try.
+                ' outer Try, or before an early exit.
                 aktfrmHaupt.Enabled = False
 
                 Try
@@ -421,6 +415,8 @@ Partial Public Class frmProjekteEingabe
                     myConnUserData.Open()
                 Catch ex As Exception
                     MsgBox(ex.Message)
+                    Me.ResumeLayout()
+                    aktfrmHaupt.Enabled = True
                     Me.Close()
                     Exit Sub
                 End Try
@@ -430,6 +426,9 @@ Partial Public Class frmProjekteEingabe
                     myConnData.Open()
                 Catch ex As Exception
                     MsgBox(ex.Message)
+                    myConnUserData.Dispose()
+                    Me.ResumeLayout()
+                    aktfrmHaupt.Enabled = True
                     Me.Close()
                     Exit Sub
                 End Try
@@ -455,8 +454,11 @@ Partial Public Class frmProjekteEingabe
                 End If
 
             Catch ex As Exception
-                ' After a load error the form is still enabled and its layout resumed.
+                ' After a load error the connections are released, the form is still enabled and
+                ' its layout resumed.
                 MsgBox(ex.Message)
+                myConnData.Dispose()
+                myConnUserData.Dispose()
             End Try
 
             Me.Enabled = True

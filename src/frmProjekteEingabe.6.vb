@@ -52,16 +52,19 @@ Partial Public Class frmProjekteEingabe
                 End If
             End If
 
-            '-- lesen der Pruefbüchre
-            DatenlesenPruefbuchZusatz(strValueCol)
-            MergeDatenZusatz()
-            ListfillProjektDaten()
-            lblDatensaetze.Text = "Datensätze: " & dgProjektDaten.Rows.FilteredInRowCount
+            Try
+                '-- lesen der Pruefbüchre
+                DatenlesenPruefbuchZusatz(strValueCol)
+                MergeDatenZusatz()
+                ListfillProjektDaten()
+                lblDatensaetze.Text = "Datensätze: " & dgProjektDaten.Rows.FilteredInRowCount
 
-            ' The connection stays open until all three loading steps have run.
-            myConnUserData.Close()
-            '-->dispose the connection  
-            myConnUserData.Dispose()
+                ' The connection stays open until all three loading steps have run or one failed.
+            Finally
+                myConnUserData.Close()
+                '-->dispose the connection  
+                myConnUserData.Dispose()
+            End Try
         End If
     End Sub
 
@@ -81,6 +84,8 @@ Partial Public Class frmProjekteEingabe
         frmAssistent.ControlBox = False
         frmAssistent.StartPosition = FormStartPosition.CenterParent
         frmAssistent.ShowDialog()
+        ' A form shown with ShowDialog is not disposed when it closes; its two results stay readable.
+        frmAssistent.Dispose()
 
         '-- wenn es geändert wurde, muss das neue Projekt geladen werden
         If (frmAssistent.aktBOLGeaendert = True And frmAssistent.aktSTRIDProjekt = strIDProjekt) Then
@@ -119,6 +124,7 @@ Partial Public Class frmProjekteEingabe
                 myConnData.Open()
             Catch ex As Exception
                 MsgBox(ex.Message)
+                myConnUserData.Dispose()
                 Me.Close()
                 Exit Sub
             End Try
@@ -356,8 +362,9 @@ Partial Public Class frmProjekteEingabe
                     DateiOeffnen(strFilename)
                 End If
             Catch myExepEtion As Exception
-                ' Any exception from Save or DateiOeffnen shows this same message.
-                MsgBox("Die Datei konnte nicht erstellt werden, da Sie verwendet wird")
+                ' An exception from Save or DateiOeffnen shows its own message.
+                SaveExcelInfragistic = False
+                MsgBox("Die Datei konnte nicht erstellt oder geöffnet werden:" & vbNewLine & myExepEtion.Message)
             End Try
 
         End If
@@ -512,7 +519,7 @@ Partial Public Class frmProjekteEingabe
 
     Private Sub cmb_ItemNotInList(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinEditors.ValidationErrorEventArgs) Handles cmSIDPruefbuchZ.ItemNotInList
         ' An empty entry is accepted and focus is released, so the user can leave the combo empty.
-        If e.InvalidText = Nothing Or e.InvalidText.Length = 0 Then
+        If e.InvalidText = Nothing OrElse e.InvalidText.Length = 0 Then
             'no text returned.
             e.RetainFocus = False
         End If

@@ -214,6 +214,7 @@ Module modPrint
         asmTMP = Nothing
         c1r = New C1.C1Report.C1Report
         c1r.Load(xmlDOC, "staProjekteDaten")
+        If bolA3 = True Then c1r.Layout.PaperSize = Drawing.Printing.PaperKind.A3
         'Felder mit Inhalt füllen
         c1r.Fields("lblProjektkennung").Text = strProjektkennung
         c1r.Fields("lblPrüfbuch").Text = "Prüfbuch " & strPruefbuch
@@ -388,6 +389,7 @@ Module modPrint
             'Verschieben um feldbreite nach rechts
             lngLeft = lngLeft + (lngFeldbreiteSumme + 30)
         Next
+        G.Dispose()
 
         'Dynamischen Datasource an Report binden
         c1r.DataSource.ConnectionString = ""

@@ -102,6 +102,19 @@ Public Class ProjekteTests
     End Sub
 
     <Fact>
+    Public Sub EditorThatCannotOpenItsDatabaseClosesAndEnablesTheMainWindowAgain()
+        Dim db As TestDb = T.Start(bolProjekt:=True)
+        ' The user database is out of reach, e.g. on a network drive that is not connected.
+        LormeRex.strConnectionUserRead = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & db.Ordner & "\fehlt.fgd"
+        Using w As New DialogWaechter()
+            Dim f = Oeffne()
+            Assert.NotEmpty(w.Meldungen)
+            Assert.True(f.IsDisposed)
+        End Using
+        Assert.True(LormeRex.aktfrmHaupt.Enabled)
+    End Sub
+
+    <Fact>
     Public Sub ChoosingASupplementaryBookAddsItsRowsForPositionsOfTheFile()
         Dim db As TestDb = T.Start(bolProjekt:=True)
         db.Exec(True, "INSERT INTO staPruefbuchZ (IDPruefbuchZ, IDPruefbuch, Bezeichnung) VALUES ('Z1', 'PB6', 'Winterbau')")
@@ -198,6 +211,32 @@ Public Class ProjekteTests
         Assert.Equal({"Pruefart"}, Anzeigen("PC\tester"))
         Assert.Empty(Anzeigen("PC\andere"))
         Assert.Equal(1, db.Query(False, "SELECT * FROM staLizenzenNews WHERE Bezeichnung='PrintTabelleConfig'").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub PrintConfigurationStaysOpenWhenItsSaveFails()
+        Dim db As TestDb = T.Start(bolProjekt:=True)
+        ' The database refuses the new record, as a validation rule or another workstation's lock would.
+        db.Exec(False, "CREATE TRIGGER gesperrt BEFORE INSERT ON staLizenzenNews BEGIN SELECT RAISE(ABORT, 'gesperrt'); END")
+        Dim f = Oeffne()
+        Dim k As LormeRex.frmPrintKonfiguration = Nothing
+        ' Speichern, then Abbrechen, run outside the watch's tick, so that the message between them is answered.
+        Using w As New DialogWaechter(Function(d)
+                                          If k IsNot Nothing Then Return True
+                                          k = CType(d, LormeRex.frmPrintKonfiguration)
+                                          T.Aktiviere(k)
+                                          Gitter(k.dgPrintTabelleConfig).Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("strBezeichnung").Value) = "Prüfart").Cells("bolAnzeigen").Value = False
+                                          k.BeginInvoke(Sub()
+                                                            DialogWaechter.Klicken(k, "butWeiter")
+                                                            DialogWaechter.Klicken(k, "butTab1Abbruch")
+                                                        End Sub)
+                                          Return True
+                                      End Function)
+            DialogWaechter.Klicken(f, "frmProjektEingabeMnuProjektDruckenConfig")
+            Assert.Contains("gesperrt", w.Meldungen.Single())
+        End Using
+        Assert.False(k.aktBOLGeaendert)
+        f.Dispose()
     End Sub
 
     <Fact>
