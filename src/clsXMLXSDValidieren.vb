@@ -120,11 +120,13 @@ Public Class clsXMLXSDValidieren
         AddHandler xmlvalidatereader.ValidationEventHandler, AddressOf ValidationCallBack
 
         c_InOrdnung = True
-        While xmlvalidatereader.Read()
-            ' N/A
-        End While
-
-        xmlvalidatereader.Close()
+        Try
+            While xmlvalidatereader.Read()
+                ' N/A
+            End While
+        Finally
+            xmlvalidatereader.Close()
+        End Try
 
         Return c_InOrdnung
 
@@ -186,7 +188,7 @@ Public Class clsXMLXSDValidieren
 
             myschema.Compile(New ValidationEventHandler(AddressOf ValidationCallBack))
         Finally
-            xmlread_stream.Close()
+            If xmlread_stream IsNot Nothing Then xmlread_stream.Close()
         End Try
 
         Return c_InOrdnung

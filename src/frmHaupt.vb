@@ -122,7 +122,7 @@ Public Class frmHaupt
         Dim logToolbars As Infragistics.Shared.ResourceCustomizer
         Dim logGrid As Infragistics.Shared.ResourceCustomizer
         Dim SupportLoc As Infragistics.Shared.ResourceCustomizer
-        ' Any exception in this block is caught and ignored, and every later step inside it is
+        ' Any exception in this block is caught and shown, and every later step inside it is
         ' skipped. ResumeLayout, the temp-file cleanup and the privilege check below still run.
         Try
             aktfrmHaupt = Me
@@ -320,7 +320,7 @@ Public Class frmHaupt
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show("Der Programmstart konnte nicht vollständig durchgeführt werden: " & ex.Message, "RENBEDOR Prüfbuch", MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Warning)
         End Try
 
         ResumeLayout()

@@ -383,45 +383,48 @@ Public Class frmProtokollUpdate
             Dim lngChangeTextsCount As Long = 0
             ' Cancellation is checked before each 4096-byte block, so a cancel takes effect after
             ' at most one more read.
-            Do While True
-                If BackgroundWorker1.CancellationPending Then
-                    'User pressed Cancel Button
-                    'Do not download and close
-                    Exit Do
-                End If
-                stp.Start()
-                byteArray = New Byte(4095) {}
-                lngReadBytes = objResponse.GetResponseStream().Read(byteArray, 0, 4096)
-                lngReadBytesTotal += lngReadBytes
-                ' Worked example: 8192 of 20480 bytes gives 40. The "/" gives a Double, which is
-                ' rounded to Long on assignment.
-                lngPercent = lngReadBytesTotal * 100 / intLength
-                ' This runs before the zero-byte check, so the last call reports the final total
-                ' before the loop ends.
-                Me.Invoke(dlgChangeTexts, intLength, lngReadBytesTotal, lngPercent, dblKbPerSecond)
-                If lngReadBytes = 0 Then
-                    Exit Do
-                End If
-                remoteFile.Write(byteArray, 0, lngReadBytes)
-                stp.Stop()
-                lngChangeTextsCount += 1
-                If lngChangeTextsCount >= 5 Then
-                    ' Each read is counted as a full 4096 bytes, so five reads are 20480 bytes.
-                    ' Example: 20480 bytes in 500 ms gives 40960 B/s, shown as 40 KB/s. The
-                    ' stopwatch keeps adding up until Reset, so the time also covers the Invoke
-                    ' calls.
-                    dblKbPerSecond = 4096 * 5 / (stp.ElapsedMilliseconds / 1000)
-                    stp.Reset()
-                    lngChangeTextsCount = 0
-                End If
-            Loop
+            Try
+                Do While True
+                    If BackgroundWorker1.CancellationPending Then
+                        'User pressed Cancel Button
+                        'Do not download and close
+                        Exit Do
+                    End If
+                    stp.Start()
+                    byteArray = New Byte(4095) {}
+                    lngReadBytes = objResponse.GetResponseStream().Read(byteArray, 0, 4096)
+                    lngReadBytesTotal += lngReadBytes
+                    ' Worked example: 8192 of 20480 bytes gives 40. The "/" gives a Double, which is
+                    ' rounded to Long on assignment.
+                    lngPercent = lngReadBytesTotal * 100 / intLength
+                    ' This runs before the zero-byte check, so the last call reports the final total
+                    ' before the loop ends.
+                    Me.Invoke(dlgChangeTexts, intLength, lngReadBytesTotal, lngPercent, dblKbPerSecond)
+                    If lngReadBytes = 0 Then
+                        Exit Do
+                    End If
+                    remoteFile.Write(byteArray, 0, lngReadBytes)
+                    stp.Stop()
+                    lngChangeTextsCount += 1
+                    If lngChangeTextsCount >= 5 Then
+                        ' Each read is counted as a full 4096 bytes, so five reads are 20480 bytes.
+                        ' Example: 20480 bytes in 500 ms gives 40960 B/s, shown as 40 KB/s. The
+                        ' stopwatch keeps adding up until Reset, so the time also covers the Invoke
+                        ' calls.
+                        dblKbPerSecond = 4096 * 5 / (stp.ElapsedMilliseconds / 1000)
+                        stp.Reset()
+                        lngChangeTextsCount = 0
+                    End If
+                Loop
 
-            'Exiting the Download loop
-            objResponse.GetResponseStream.Close()
-            remoteFile.Close()
+            Finally
+                'Exiting the Download loop, also when a read or write throws
+                objResponse.GetResponseStream.Close()
+                remoteFile.Close()
+            End Try
 
-            ' The downloaded file is deleted here, so the File.Exists check below skips the unzip
-            ' after a cancel.
+            ' After a cancel the downloaded file is deleted and the work ends here, without the
+            ' unzip and without the success report below.
             If BackgroundWorker1.CancellationPending Then
                 'User cancelled the Download
                 'Delete the file from the Temp-Directory
@@ -435,6 +438,7 @@ Public Class frmProtokollUpdate
                     'No close is done since this Windows message was generated from Backgroundworker
                     'End of Backgroundworker process may cause an Invoke-Error
                 End Try
+                Exit Sub
             End If
 
             'Do the work with the downloaded file
@@ -486,6 +490,9 @@ Public Class frmProtokollUpdate
                 Catch ex As Exception
                     'There was an error opening the zip
                     MessageBox.Show("Ungültige ZIP Datei." & ex.Message, "RENBEDOR Prüfbuch Protokolle ZIP")
+                    ' The download is reported as failed, not as success.
+                    Me.Invoke(New DownloadCompleteSafe(AddressOf DownloadComplete), True)
+                    Exit Sub
                 End Try
             End If
 

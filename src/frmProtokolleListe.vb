@@ -44,10 +44,11 @@ Public Class frmProtokolleListe
                     aktFrmProtokollUpdate.ShowDialog()
                     aktFrmProtokollUpdate.Dispose()
 
-                    ' Status is read from aktLizenzPur, which outlives the disposed dialog. Only
-                    ' "Update" rereads the folder.
+                    ' Status is read from aktLizenzPur, which outlives the disposed dialog. "Update"
+                    ' and "Close" (Abbrechen, also after a failed unzip that removed the old files)
+                    ' reread the folder.
                     Select Case aktLizenzPur.Status
-                        Case "Update"
+                        Case "Update", "Close"
                             Me.MakeDatenlesen()
                     End Select
                 End If

@@ -39,6 +39,7 @@ Module modDaten
         Catch ex As Exception
             MakeStart = "Conn"
             myConnUser.Dispose()
+            myConn.Dispose()
             Exit Function
         End Try
 

@@ -28,7 +28,6 @@ Module modShowSplashScreen
         Loop
 
         aktSplashScreen.Close()
-        myThread.Abort()
         myThread = Nothing
     End Sub
 

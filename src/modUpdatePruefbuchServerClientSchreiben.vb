@@ -15,7 +15,8 @@ Module modUpdatePruefbuchServerClientSchreiben
     ''' <summary>
     ''' Writes staPruefbuch and then staPruefbuchDaten over one connection opened with
     ''' strConnectionWrite. No transaction wraps the steps, so rows already written stay written
-    ''' after a cancel or an error.
+    ''' after a cancel or an error. Returns True only when both tables were written without
+    ''' a cancel or an error.
     ''' </summary>
     Public Function WriteUpdatePruefbuchServerClient(ByRef dsClientUPDaten As DataSet, ByRef aktFRMLokalWebUpdate As frmLokalWebUpdate, ByRef bgwCopyThread As BackgroundWorker) As Boolean
 
@@ -57,7 +58,7 @@ Module modUpdatePruefbuchServerClientSchreiben
                 End If
 
                 myConnData.Close()
-
+                WriteUpdatePruefbuchServerClient = True
 
             Catch ex As Exception
                 ' An exception from any Update ends up here. It skips the remaining rows and, if

@@ -20,15 +20,14 @@ Module modXMLBase64LoadSave
 
         Dim ByteArray As Byte()
         Try
-            Dim fs As FileStream
-            fs = File.OpenRead(strFilePath)
-            ' ReDim takes the upper bound, hence Length - 1. A 10-byte file gives indices 0 to 9;
-            ' an empty file gives a zero-length array.
-            ReDim ByteArray(fs.Length - 1)
-            fs.Read(ByteArray, 0, ByteArray.Length)
-            fs.Close()
-            fs.Dispose()
+            Using fs As FileStream = File.OpenRead(strFilePath)
+                ' ReDim takes the upper bound, hence Length - 1. A 10-byte file gives indices 0 to 9;
+                ' an empty file gives a zero-length array.
+                ReDim ByteArray(fs.Length - 1)
+                fs.Read(ByteArray, 0, ByteArray.Length)
+            End Using
         Catch ex As Exception
+            ByteArray = Nothing
         End Try
 
         Return ByteArray
@@ -51,12 +50,10 @@ Module modXMLBase64LoadSave
         Dim strBase64 As String = ""
         Try
             Dim ByteArray As Byte()
-            Dim fs As FileStream
-            fs = File.OpenRead(strFilePath)
-            ReDim ByteArray(fs.Length - 1)
-            fs.Read(ByteArray, 0, ByteArray.Length)
-            fs.Close()
-            fs.Dispose()
+            Using fs As FileStream = File.OpenRead(strFilePath)
+                ReDim ByteArray(fs.Length - 1)
+                fs.Read(ByteArray, 0, ByteArray.Length)
+            End Using
 
             ' Base64 turns every 3 bytes into 4 characters, so 300 bytes become 400 characters.
             strBase64 = Convert.ToBase64String(ByteArray)

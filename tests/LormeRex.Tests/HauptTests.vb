@@ -82,6 +82,20 @@ Public Class HauptTests
     End Sub
 
     <Fact>
+    Public Sub Start_meldet_einen_Datenordner_der_nicht_angelegt_werden_kann()
+        ' A file stands where the data folder should be, so the databases cannot be made.
+        Dim strDatei As String = NeuerOrdner()
+        File.WriteAllText(strDatei, "")
+        strSYSDBPfad = strDatei
+        strSYSDBUserPfad = strDatei & "\user"
+        Using w As New DialogWaechter()
+            Dim f As New frmHaupt
+            f.Dispose()
+            Assert.StartsWith("Der Programmstart konnte nicht vollständig durchgeführt werden: ", w.Meldungen.Single())
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Schliessen_speichert_die_Fensterposition_fuer_den_naechsten_Start()
         Dim strSettings As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), "RENBEDORPruef6", "Settings.xml")
         Dim geoeffnet As New List(Of String)
