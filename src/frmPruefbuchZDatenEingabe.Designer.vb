@@ -306,7 +306,7 @@ Partial Class frmPruefbuchZDatenEingabe
         ValueListItem13.DataValue = "EP"
         ValueListItem13.DisplayText = "EP"
         ValueListItem14.DataValue = "KP"
-        ValueListItem14.DisplayText = "KKP"
+        ValueListItem14.DisplayText = "KP"
         ValueListItem15.DataValue = "ID"
         ValueListItem15.DisplayText = "ID"
         ValueListItem16.DataValue = "SP"

@@ -188,9 +188,7 @@ Public Class frmPruefbuchZDatenEingabe
                 strName = strName.Substring(3, strName.Length - 3)
                 aktCmb = aktSteuerelement
                 If Not IsDBNull(drAkt.Item(strName)) Then
-                    ' The combo is set by its data value on read, but its Text is stored on write.
-                    ' Where display text and data value differ ("KKP" versus "KP"), the display
-                    ' text is what gets stored.
+                    ' The combo is set by its data value on read and its value is stored on write.
                     aktCmb.Value = drAkt.Item(strName)
                 Else
                     aktCmb.Value = ""
@@ -277,6 +275,8 @@ Public Class frmPruefbuchZDatenEingabe
             datenschreiben = True
         Catch ex As Exception
             MsgBox(ex.Message)
+            ' Drops a new row added above and the edit begun, so no half-written row stays.
+            dsPruefbuchZDaten.Tables("staPruefbuchZDaten").RejectChanges()
         End Try
     End Function
 
@@ -349,7 +349,7 @@ Public Class frmPruefbuchZDatenEingabe
                 ' An empty "cmb" is stored as DBNull, an empty "cmt" or "txt" is stored as an
                 ' empty string, and an empty "txd" is stored as 0.
                 If Not aktCmb.Text = "" Then
-                    drAkt.Item(strName) = aktCmb.Text
+                    drAkt.Item(strName) = aktCmb.Value
                 Else
                     drAkt.Item(strName) = DBNull.Value
                 End If

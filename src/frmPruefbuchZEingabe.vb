@@ -20,8 +20,8 @@ Public Class frmPruefbuchZEingabe
     Public bolCopy As Boolean = False 'Variable zur Festlegung ob man eine Kopie macht
     Private strIDPruefbuchZ As String 'Variable ID f. Datenzugriff
     ''' <summary>
-    ''' 1 = new record, 2 = edit. Datenlesen and Datenschreiben branch on it, and the copy path sets
-    ''' it to 1.
+    ''' 1 = new record, 2 = edit. Datenlesen and Datenschreiben branch on it, the copy path sets it
+    ''' to 1, and a written header sets it to 2.
     ''' </summary>
     Private intArt As Integer 'Variable Art der Öffnung 1=New 2=Edit
     Private bolAktGeaendert As Boolean = False 'Variable 'Flag ob Projekt geändert wurde 
@@ -938,6 +938,8 @@ Public Class frmPruefbuchZEingabe
             '*Update dsPruefbuchZ *
             adpAdapter.Update(dsPruefbuchZ, "staPruefbuchZ")
             dsPruefbuchZ.Tables("staPruefbuchZ").AcceptChanges()
+            ' The header now exists, so a save repeated after a failed row updates it.
+            intArt = 2
             '*Dispose*
             sqlCMDBuilder.Dispose()
             adpAdapter.Dispose()
@@ -946,10 +948,11 @@ Public Class frmPruefbuchZEingabe
             Datenschreiben = DatenschreibenPruefbuchZDaten()
         Catch ex As Exception
             MsgBox(ex.Message)
+        Finally
+            '* Verbindung schliessen *
+            myConnUserData.Close()
+            myConnUserData.Dispose()
         End Try
-        '* Verbindung schliessen *
-        myConnUserData.Close()
-        myConnUserData.Dispose()
 
     End Function
 
@@ -1136,6 +1139,8 @@ Public Class frmPruefbuchZEingabe
                         adpAdapter.UpdateCommand = sqlCMDBuilder.GetUpdateCommand
                         adpAdapter.Update(ds, "staPruefbuchZDaten") 'Update dsPruefbuchZ DS
                         ds.Tables("staPruefbuchZDaten").AcceptChanges()
+                        ' Written: a save repeated after a later failure does not insert it again.
+                        drAkt.Item("Status") = DBNull.Value
                         'Dispose
                         sqlCMDBuilder.Dispose()
                         adpAdapter.Dispose()
@@ -1213,6 +1218,8 @@ Public Class frmPruefbuchZEingabe
             DatenschreibenPruefbuchZDaten = True
         Catch ex As System.Exception
             MsgBox(ex.Message)
+            ' Rows deleted in the database so far leave the table, so a repeated save can read it.
+            dsPruefbuchZ.Tables("staPruefbuchZDaten").AcceptChanges()
         End Try
     End Function
 

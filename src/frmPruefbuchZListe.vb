@@ -139,10 +139,12 @@ Public Class frmPruefbuchZListe
         strSql = strSql & " ORDER BY Bezeichnung"
 
         Dim da As New System.Data.OleDb.OleDbDataAdapter(strSql, myConnUserData)
-        da.Fill(dsListFill, "staPruefbuchZ")
-
-        myConnUserData.Close()
-        myConnUserData.Dispose()
+        Try
+            da.Fill(dsListFill, "staPruefbuchZ")
+        Finally
+            myConnUserData.Close()
+            myConnUserData.Dispose()
+        End Try
 
         Dim drPruefbuch As DataRow
         Dim drPruefbuchTemp As DataRow()

@@ -143,4 +143,42 @@ Public Class PruefbuchZTests
             aktfrmHaupt.Close()
         End Using
     End Sub
+
+    <Fact>
+    Public Sub EineNichtGeschriebeneZeileLaesstDasNeueBuchOffenUndDasNaechsteSpeichernSchreibtAlles()
+        Dim db As TestDb = PruefbuchTests.Start()
+        db.Exec(True, "CREATE TRIGGER Sperre BEFORE INSERT ON staPruefbuchZDaten WHEN NEW.Pruefgut = 'Treppe' BEGIN SELECT RAISE(ABORT, 'Zeile gesperrt'); END")
+        Using w As New DialogWaechter(AddressOf Dialog)
+            Dim buch As New frmPruefbuchZEingabe With {.aktINTArt = 1, .MdiParent = aktfrmHaupt}
+            buch.Show()
+            DialogWaechter.Warten(400)
+            DirectCast(buch.Controls.Find("cmbIDPruefbuch", True)(0), Infragistics.Win.UltraWinEditors.UltraComboEditor).Value = "B1"
+            buch.txtBezeichnung.Text = "Zusatz"
+            For Each strZeile As String In {"1Geländer", "2Treppe"}
+                schritte.Enqueue(Sub(d)
+                                     Eingeben(d.txtLG, strZeile.Substring(0, 1), d.txtPruefgut)
+                                     d.txtPruefgut.Text = strZeile.Substring(1)
+                                     ' The second entry of the test-type list.
+                                     DirectCast(d.Controls.Find("cmbPruefart", True)(0), ComboBox).SelectedIndex = 1
+                                     d.butSchreiben.PerformClick()
+                                 End Sub)
+                DialogWaechter.Klicken(buch, "butNeuPruefbuchZDaten")
+            Next
+
+            ' The second row is refused: the book stays open, and saving again writes the rest once.
+            DialogWaechter.Klicken(buch, "frmProjektEingabeMnuProjektSpeichern")
+            Assert.False(buch.IsDisposed)
+            Assert.Contains("Zeile gesperrt", String.Join(" ", w.Meldungen))
+            Dim id As String = buch.aktSTRIDPruefbuchZ
+            Assert.Equal({id & "|01|||01|Geländer"}, Zeilen(db))
+            db.Exec(True, "DROP TRIGGER Sperre")
+            DialogWaechter.Klicken(buch, "frmProjektEingabeMnuProjektSpeichern")
+            Assert.True(buch.IsDisposed)
+            Assert.Single(db.Query(True, "SELECT * FROM staPruefbuchZ").Rows)
+            Assert.Equal({id & "|01|||01|Geländer", id & "|02|||02|Treppe"}, Zeilen(db))
+            ' The chosen test type is stored by its code.
+            Assert.Equal({"KP", "KP"}, db.Query(True, "SELECT Pruefart FROM staPruefbuchZDaten").Rows.Cast(Of DataRow).Select(Function(r) r(0)).ToArray())
+            aktfrmHaupt.Close()
+        End Using
+    End Sub
 End Class
