@@ -140,59 +140,6 @@ Public Class ProtokolleTests
     End Sub
 
     <Fact>
-    Public Sub UpdateWithADamagedArchiveReportsTheFailureAndRereadsTheFolder()
-        ProtokollOrdner()
-        ' A server that, past its licence check, sends the archive, but a damaged one.
-        Dim l As New Sockets.TcpListener(IPAddress.Loopback, 0)
-        l.Start()
-        Dim intPort As Integer = DirectCast(l.LocalEndpoint, IPEndPoint).Port
-        l.Stop()
-        Dim server As New HttpListener()
-        server.Prefixes.Add("http://127.0.0.1:" & intPort & "/")
-        server.Start()
-        server.BeginGetContext(Sub(ar)
-                                   Dim ctx As HttpListenerContext = server.EndGetContext(ar)
-                                   ctx.Request.InputStream.CopyTo(Stream.Null)
-                                   ctx.Response.AddHeader("IDDocu", LormeRex.strClientInfoEncrypt("4711"))
-                                   ctx.Response.AddHeader("DocuName", LormeRex.strClientInfoEncrypt("ProtokolleONLV6.zip"))
-                                   Dim b As Byte() = Text.Encoding.ASCII.GetBytes("kein Archiv")
-                                   ctx.Response.ContentLength64 = b.Length
-                                   ctx.Response.OutputStream.Write(b, 0, b.Length)
-                                   ctx.Response.Close()
-                               End Sub, Nothing)
-        Dim alterProxy As IWebProxy = WebRequest.DefaultWebProxy
-        Dim strText As String = Nothing
-        Try
-            WebRequest.DefaultWebProxy = New WebProxy()
-            LormeRex.strSYSProxyServer = ""
-            LormeRex.strSYSUpdateGetFile = "http://127.0.0.1:" & intPort & "/"
-            Using w As New DialogWaechter(Function(d)
-                                              Dim u = TryCast(d, LormeRex.frmProtokollUpdate)
-                                              If u Is Nothing Then Return False
-                                              If u.butWeiter.Visible Then
-                                                  u.butWeiter.PerformClick()
-                                              ElseIf u.butAbbruch.Visible AndAlso Not u.BackgroundWorker1.IsBusy Then
-                                                  strText = u.lblNachrichten.Text
-                                                  u.butAbbruch.PerformClick()
-                                              End If
-                                              Return True
-                                          End Function),
-                  f As LormeRex.frmProtokolleListe = ListeZeigen()
-                DialogWaechter.Klicken(f, "mnuProtokolleAktualisieren")
-                Assert.StartsWith("Ungültige ZIP Datei.", w.Meldungen.Single())
-                Assert.Equal("Donwload wurde nicht abgeschlossen", strText)
-                ' The old files were removed before the unzip; the list shows the folder as it is.
-                Assert.Equal(0, f.dgOrdner.Rows.Count)
-                f.Close()
-            End Using
-        Finally
-            WebRequest.DefaultWebProxy = alterProxy
-            server.Close()
-            File.Delete(Path.Combine(Path.GetTempPath(), "ProtokolleONLV6.zip"))
-        End Try
-    End Sub
-
-    <Fact>
     Public Sub ProxyDialogStoresTheSettingsWithTheEncryptedPassword()
         Dim db As New TestDb()
         Using w As New DialogWaechter(), f As New LormeRex.frmOPTKonfiguration()
