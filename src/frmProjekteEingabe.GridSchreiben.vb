@@ -3,7 +3,6 @@ Imports Infragistics
 Imports Infragistics.Win
 
 Partial Public Class frmProjekteEingabe
-    Inherits System.Windows.Forms.Form
 
     ' Private Variables
 #Region "Grids"

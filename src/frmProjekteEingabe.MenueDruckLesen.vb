@@ -8,7 +8,6 @@ Imports System.Security.Cryptography
 
 Imports C1.C1Excel
 Partial Public Class frmProjekteEingabe
-    Inherits System.Windows.Forms.Form
 
 #Region "Globale Variablen dieses Formulars"
 

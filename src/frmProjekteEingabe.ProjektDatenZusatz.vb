@@ -10,7 +10,6 @@ Imports System.Xml
 
 Partial Public Class frmProjekteEingabe
 
-    Inherits System.Windows.Forms.Form
 
 #Region "Procedures"
 

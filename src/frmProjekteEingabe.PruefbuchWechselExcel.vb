@@ -5,7 +5,6 @@ Imports System.Reflection
 
 Partial Public Class frmProjekteEingabe
 
-    Inherits System.Windows.Forms.Form
 
 #Region " Windows Form Designer generated code "
 

@@ -15,7 +15,6 @@ Imports Infragistics.Win.Misc
 Imports System.Data.OleDb
 
 Partial Public Class frmProjekteEingabe
-    Inherits System.Windows.Forms.Form
 
     Private bolAktGeaendert As Boolean = False 'für Einstellung in frmHaupt
 
