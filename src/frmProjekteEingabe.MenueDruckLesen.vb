@@ -9,10 +9,6 @@ Imports System.Security.Cryptography
 Imports C1.C1Excel
 Partial Public Class frmProjekteEingabe
 
-#Region "Globale Variablen dieses Formulars"
-
-#End Region
-
 #Region " Eigenschaften "
 
     Public Property aktSTRIDProjekt() As String

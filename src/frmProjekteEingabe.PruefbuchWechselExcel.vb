@@ -6,10 +6,6 @@ Imports System.Reflection
 Partial Public Class frmProjekteEingabe
 
 
-#Region " Windows Form Designer generated code "
-
-#End Region
-
     ''' <summary>
     ''' bolAufbau is True while the form fills its controls. Changes made during loading are
     ''' therefore not marked red and do not enable saving.
