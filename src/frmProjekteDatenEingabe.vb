@@ -1,4 +1,3 @@
-Imports LormeRex.frmMain
 Public Class frmProjekteDatenEingabe
     Inherits System.Windows.Forms.Form
     Private strIDProjektDaten As String
