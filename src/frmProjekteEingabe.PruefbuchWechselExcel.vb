@@ -43,7 +43,7 @@ Partial Public Class frmProjekteEingabe
             strValueCol = ""
             If (Not IsNothing(cmSIDPruefbuchZ.Value)) Then
                 If (cmSIDPruefbuchZ.Value.ToString <> "") Then
-                    strValueCol = CStr(cmSIDPruefbuchZ.Value.ToString)
+                    strValueCol = cmSIDPruefbuchZ.Value.ToString
                 End If
             End If
 
