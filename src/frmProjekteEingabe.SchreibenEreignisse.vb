@@ -476,7 +476,7 @@ Partial Public Class frmProjekteEingabe
 
     End Sub
 
-    Private Sub frmPersonenEingabe_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
+    Private Sub frmProjekteEingabe_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
 
     End Sub
 
