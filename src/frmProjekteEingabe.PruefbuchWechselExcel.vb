@@ -356,10 +356,10 @@ Partial Public Class frmProjekteEingabe
                                                       MessageBoxOptions.DefaultDesktopOnly, False) = DialogResult.Yes Then
                     DateiOeffnen(strFilename)
                 End If
-            Catch myExepEtion As Exception
+            Catch myException As Exception
                 ' An exception from Save or DateiOeffnen shows its own message.
                 SaveExcelInfragistic = False
-                MsgBox("Die Datei konnte nicht erstellt oder geöffnet werden:" & vbNewLine & myExepEtion.Message)
+                MsgBox("Die Datei konnte nicht erstellt oder geöffnet werden:" & vbNewLine & myException.Message)
             End Try
 
         End If
