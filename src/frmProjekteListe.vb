@@ -431,7 +431,7 @@ Public Class frmProjekteListe
 
   End Sub
 
-  Private Sub deleteDokument(ByVal intID As String)
+  Private Sub deleteDokument(ByVal strID As String)
 
     Dim strSqlUserCmd As String
     Dim cmdSqlUserCmd As System.Data.OleDb.OleDbCommand
@@ -460,19 +460,19 @@ Public Class frmProjekteListe
         ' OLE DB binds "?" placeholders by position and ignores the parameter name. Each command
         ' has exactly one placeholder, so exactly one parameter is added. The ID is passed as a
         ' string.
-        cmdSqlUserCmd.Parameters.AddWithValue("@IDProjekt", intID)
+        cmdSqlUserCmd.Parameters.AddWithValue("@IDProjekt", strID)
         cmdSqlUserCmd.ExecuteNonQuery()
         cmdSqlUserCmd.Dispose()
 
         strSqlUserCmd = "DELETE FROM staProjekteDaten WHERE IDProjekt= ?"
         cmdSqlUserCmd = New System.Data.OleDb.OleDbCommand(strSqlUserCmd, myConnUserData)
-        cmdSqlUserCmd.Parameters.AddWithValue("@IDProjekt", intID)
+        cmdSqlUserCmd.Parameters.AddWithValue("@IDProjekt", strID)
         cmdSqlUserCmd.ExecuteNonQuery()
         cmdSqlUserCmd.Dispose()
 
         strSqlUserCmd = "DELETE FROM staProjekte WHERE IDProjekt= ?"
         cmdSqlUserCmd = New System.Data.OleDb.OleDbCommand(strSqlUserCmd, myConnUserData)
-        cmdSqlUserCmd.Parameters.AddWithValue("@IDProjekt", intID)
+        cmdSqlUserCmd.Parameters.AddWithValue("@IDProjekt", strID)
         cmdSqlUserCmd.ExecuteNonQuery()
         cmdSqlUserCmd.Dispose()
 
