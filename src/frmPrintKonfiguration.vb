@@ -56,7 +56,7 @@ Public Class frmPrintKonfiguration
         Dim StringWriter As New System.IO.StringWriter
         ' With the schema included, the stored XML can be read back with its column types.
         dsPrintTabelleConfig.WriteXml(StringWriter, System.Data.XmlWriteMode.WriteSchema)
-        Dim myLabTab As String = StringWriter.ToString
+        Dim strInhalt As String = StringWriter.ToString
         StringWriter.Dispose()
 
         'Verbindung öffnen
@@ -108,7 +108,7 @@ Public Class frmPrintKonfiguration
             DRSQL.Item("AenderungVon") = strSYSArbeitsplatz
             DTSQL.Rows.Add(DRSQL)
         End If
-        DRSQL.Item("Inhalt") = myLabTab
+        DRSQL.Item("Inhalt") = strInhalt
         DRSQL.Item("Aenderung") = Now
 
         'Abspeichern
