@@ -263,10 +263,10 @@ Partial Public Class frmProjekteEingabe
                     strSuchkriterien = strSuchkriterien.Substring(0, strSuchkriterien.Length - 5) 'Wegmachen des letzten " und "
                     drgef = dtPruefbuchDaten.Select(strSuchkriterien, "")
 
-                    For Each drADMOData As DataRow In drgef
+                    For Each drLVPosition As DataRow In drgef
 
                         'Wenn es die Position schon gibt
-                        Dim drPruefbuchProjektDaten() As DataRow = dsProjektDaten.Tables("staProjekteDaten").Select("IDProjektDaten='" & drADMOData("IDProjekteDaten") & "'", "")
+                        Dim drPruefbuchProjektDaten() As DataRow = dsProjektDaten.Tables("staProjekteDaten").Select("IDProjektDaten='" & drLVPosition("IDProjekteDaten") & "'", "")
 
                         If drPruefbuchProjektDaten.Length > 0 Then
                             drProjekteDaten = drPruefbuchProjektDaten(0)
@@ -277,19 +277,19 @@ Partial Public Class frmProjekteEingabe
                             ' cannot find them by IDProjektDaten and adds another row.
                             drProjekteDaten("IDProjektDaten") = System.Guid.NewGuid().ToString
                             drProjekteDaten("IDProjekt") = Me.strIDProjekt
-                            drProjekteDaten("HG") = drADMOData("HG")
-                            drProjekteDaten("HGBezeichnung") = drADMOData("HGUeberschrift")
-                            drProjekteDaten("OG") = drADMOData("OG")
-                            drProjekteDaten("OGBezeichnung") = drADMOData("OGUeberschrift")
-                            drProjekteDaten("LG") = drADMOData("LG")
-                            drProjekteDaten("ULG") = drADMOData("ULG")
-                            drProjekteDaten("Pos") = drADMOData("Pos")
-                            drProjekteDaten("FPos") = drADMOData("FPos")
-                            drProjekteDaten("LGULFPos") = drADMOData("LGULFPos")
-                            drProjekteDaten("Bezeichnung") = drADMOData("Bezeichnung")
-                            drProjekteDaten("Einheit") = drADMOData("Einheit")
-                            drProjekteDaten("Leistungsteil") = drADMOData("Leistungsteil")
-                            drProjekteDaten("LVMenge") = drADMOData("LVMenge")
+                            drProjekteDaten("HG") = drLVPosition("HG")
+                            drProjekteDaten("HGBezeichnung") = drLVPosition("HGUeberschrift")
+                            drProjekteDaten("OG") = drLVPosition("OG")
+                            drProjekteDaten("OGBezeichnung") = drLVPosition("OGUeberschrift")
+                            drProjekteDaten("LG") = drLVPosition("LG")
+                            drProjekteDaten("ULG") = drLVPosition("ULG")
+                            drProjekteDaten("Pos") = drLVPosition("Pos")
+                            drProjekteDaten("FPos") = drLVPosition("FPos")
+                            drProjekteDaten("LGULFPos") = drLVPosition("LGULFPos")
+                            drProjekteDaten("Bezeichnung") = drLVPosition("Bezeichnung")
+                            drProjekteDaten("Einheit") = drLVPosition("Einheit")
+                            drProjekteDaten("Leistungsteil") = drLVPosition("Leistungsteil")
+                            drProjekteDaten("LVMenge") = drLVPosition("LVMenge")
 
                             ' Zeile 0, ZWert "Z" and bolZWert True mark the row as a supplement,
                             ' which is what the Select at the start of this method removes on the
