@@ -106,7 +106,7 @@ Public Class frmProjektAssistentChange
     Dim myConnData As System.Data.OleDb.OleDbConnection
     Dim myDataAdapter As OleDb.OleDbDataAdapter
     Dim cmdData As OleDb.OleDbCommand
-    Dim dsData As System.Data.DataTable
+    Dim dtData As System.Data.DataTable
     Dim drData As DataRow
 
     Dim strSQL As String
@@ -121,7 +121,7 @@ Public Class frmProjektAssistentChange
     End Try
 
 
-    dsData = New DataTable()
+    dtData = New DataTable()
     strSQL = "SELECT IDProjekt, IDPruefbuch, Projektkennung, ONLVDaten"
     strSQL = strSQL & " FROM staProjekte"
     strSQL = strSQL & " WHERE IDProjekt=?"
@@ -131,7 +131,7 @@ Public Class frmProjektAssistentChange
 
     Try
       myDataAdapter = New OleDb.OleDbDataAdapter(cmdData)
-      myDataAdapter.Fill(dsData)
+      myDataAdapter.Fill(dtData)
     Catch ex As Exception
       MsgBox(ex.Message)
     Finally
@@ -140,8 +140,8 @@ Public Class frmProjektAssistentChange
     End Try
 
     ' If no project row exists, nothing is shown and the combo stays hidden.
-    If dsData.Rows.Count > 0 Then
-      drData = dsData.Rows(0)
+    If dtData.Rows.Count > 0 Then
+      drData = dtData.Rows(0)
       If IsDBNull(drData("Projektkennung")) = False Then
         txtProjektkennung.Text = CType(drData("Projektkennung"), String)
       End If
@@ -564,8 +564,8 @@ Public Class frmProjektAssistentChange
   Private Function DatenschreibenProjektDaten(ByRef myConnUserData As OleDb.OleDbConnection) As Boolean
     Dim dtData As System.Data.DataTable
     Dim drData As DataRow
-    Dim dsFindRows() As DataRow
-    Dim dsFindRows2() As DataRow
+    Dim drFindRows() As DataRow
+    Dim drFindRows2() As DataRow
     Dim drFindRow As DataRow
 
     ' MakePruefbuchDaten sets dtDatenProjekt; the check below stops when it is Nothing.
@@ -645,11 +645,11 @@ Public Class frmProjektAssistentChange
         ' characters).
         If strWhere.Length > 5 Then
           strWhere = strWhere.Substring(0, strWhere.Length - 5)
-          dsFindRows = Me.aktProjektDetail.dtDatenExport.Select(strWhere, "")
-          For Each drFindRow2 As DataRow In dsFindRows
-            dsFindRows2 = dtData.Select("IDProjektDaten='" & drFindRow2("IDProjekteDaten") & "'", "")
-            If dsFindRows2.Length > 0 Then
-              drData = dsFindRows2(0)
+          drFindRows = Me.aktProjektDetail.dtDatenExport.Select(strWhere, "")
+          For Each drFindRow2 As DataRow In drFindRows
+            drFindRows2 = dtData.Select("IDProjektDaten='" & drFindRow2("IDProjekteDaten") & "'", "")
+            If drFindRows2.Length > 0 Then
+              drData = drFindRows2(0)
             Else
               drData = dtData.NewRow()
               dtData.Rows.Add(drData)
