@@ -176,11 +176,11 @@ Module modProjektDaten
 
         ' A fresh Guid on every call. The same string must reach both ONLV4Import and
         ' ONLV4MakeListe, so the two calls share one value.
-        Dim strIDKurzbeschreibungen As String = System.Guid.NewGuid.ToString()
+        Dim strIDProjekte As String = System.Guid.NewGuid.ToString()
 
         Dim myDataSet As DataSet = New DataSet
-        ONLV4Import(myDataSet, myDocument, strIDKurzbeschreibungen, bolEntfernteDatensaetze)
-        ONLV4MakeListe(myDataSet, dtErgebnis, strIDKurzbeschreibungen)
+        ONLV4Import(myDataSet, myDocument, strIDProjekte, bolEntfernteDatensaetze)
+        ONLV4MakeListe(myDataSet, dtErgebnis, strIDProjekte)
 
     End Function
 
