@@ -9,11 +9,11 @@ Module modGetNode
     ''' </summary>
     Public Function GetNodeByPathName(ByRef aktStartNode As XmlNode, ByVal strPfad As String) As XmlNode
 
-        Dim aktNodeA As XmlNode = Nothing
+        Dim aktZielNode As XmlNode = Nothing
 
-        Call FindeNode(aktStartNode, aktNodeA, strPfad, "")
+        Call FindeNode(aktStartNode, aktZielNode, strPfad, "")
 
-        Return aktNodeA
+        Return aktZielNode
 
     End Function
 
@@ -24,17 +24,17 @@ Module modGetNode
             Exit Sub
         End If
 
-        For Each aktnode_0 As XmlNode In aktNodeHaupt.ChildNodes
+        For Each aktNode As XmlNode In aktNodeHaupt.ChildNodes
 
             Dim strAktNodeName As String = ""
-            strAktNodeName = aktnode_0.LocalName.ToString
+            strAktNodeName = aktNode.LocalName.ToString
 
             If strAktPfad & strAktNodeName = strPfad Then
-                aktZielNode = aktnode_0
+                aktZielNode = aktNode
                 Exit Sub
             End If
 
-            Call FindeNode(aktnode_0, aktZielNode, strPfad, strAktPfad & strAktNodeName)
+            Call FindeNode(aktNode, aktZielNode, strPfad, strAktPfad & strAktNodeName)
 
         Next
 
