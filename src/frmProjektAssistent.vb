@@ -69,7 +69,7 @@ Public Class frmProjektAssistent
     Private Sub frmProjektAssistent_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
     End Sub
 
-    Private Sub butONLVSchemaSuchen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butONLVDatenSuchen.Click
+    Private Sub butONLVDatenSuchen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butONLVDatenSuchen.Click
         Dim OFDRePo As OpenFileDialog
         Dim strGefunden As String = ""
         Dim strReportName As String
