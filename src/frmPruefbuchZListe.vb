@@ -146,7 +146,7 @@ Public Class frmPruefbuchZListe
             myConnUserData.Dispose()
         End Try
 
-        Dim drPruefbuch As DataRow
+        Dim drPruefbuchZ As DataRow
         Dim drPruefbuchTemp As DataRow()
         Dim drPruefbuchSingle As DataRow
 
@@ -154,15 +154,15 @@ Public Class frmPruefbuchZListe
         ' below.
         dsListFill.Tables("staPruefbuchZ").Columns.Add("Pruefbuch", Type.GetType("System.String"))
 
-        For Each drPruefbuch In dsListFill.Tables("staPruefbuchZ").Rows
-            If drPruefbuch("IDPruefbuch").ToString <> "" Then
+        For Each drPruefbuchZ In dsListFill.Tables("staPruefbuchZ").Rows
+            If drPruefbuchZ("IDPruefbuch").ToString <> "" Then
                 ' The book name is looked up in memory in dtPruefbuch with the ID quoted, e.g. ID
                 ' 7 gives the filter IDPruefbuch='7'. Entries with no ID or no match keep an empty
                 ' Pruefbuch cell.
-                drPruefbuchTemp = dtPruefbuch.Select("IDPruefbuch='" & drPruefbuch("IDPruefbuch") & "'")
+                drPruefbuchTemp = dtPruefbuch.Select("IDPruefbuch='" & drPruefbuchZ("IDPruefbuch") & "'")
                 If drPruefbuchTemp.Length > 0 Then
                     drPruefbuchSingle = drPruefbuchTemp(0)
-                    drPruefbuch("Pruefbuch") = drPruefbuchSingle("Bezeichnung")
+                    drPruefbuchZ("Pruefbuch") = drPruefbuchSingle("Bezeichnung")
                 End If
             End If
         Next
@@ -277,7 +277,7 @@ Public Class frmPruefbuchZListe
 
     End Sub
 
-    Private Sub deleteSammlung(intID As String)
+    Private Sub deleteSammlung(strID As String)
         If MsgBox("Wollen Sie das ausgewählte Sammlung löschen?", MsgBoxStyle.YesNo) = vbYes Then
             Try
                 myConnUserData = New OleDbConnection(strConnectionUserWrite)
@@ -297,14 +297,14 @@ Public Class frmPruefbuchZListe
                 Dim myCmd As New OleDbCommand(strSql, myConnUserData)
                 ' OleDb binds parameters by position to the ? markers, so only the order in which
                 ' they are added matters, not the name given here.
-                myCmd.Parameters.AddWithValue("@IDPruefbuchZ", intID)
+                myCmd.Parameters.AddWithValue("@IDPruefbuchZ", strID)
 
                 myCmd.ExecuteNonQuery()
                 myCmd.Dispose()
 
                 strSql = "DELETE FROM staPruefbuchZ WHERE IDPruefbuchZ= ?"
                 myCmd = New OleDbCommand(strSql, myConnUserData)
-                myCmd.Parameters.AddWithValue("@IDPruefbuchZ", intID)
+                myCmd.Parameters.AddWithValue("@IDPruefbuchZ", strID)
 
                 myCmd.ExecuteNonQuery()
                 myCmd.Dispose()
