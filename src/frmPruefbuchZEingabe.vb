@@ -1396,7 +1396,7 @@ Public Class frmPruefbuchZEingabe
         End If
     End Sub
 
-    Private Sub frmPersonenEingabe_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
+    Private Sub frmPruefbuchZEingabe_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
 
     End Sub
 
@@ -1404,7 +1404,7 @@ Public Class frmPruefbuchZEingabe
         openPruefbuchZDaten(e.Row.Cells("IDPruefbuchZDaten").Text)
     End Sub
 
-    Private Sub dgProjektDaten_AfterRowFilterChanged(sender As Object, e As Infragistics.Win.UltraWinGrid.AfterRowFilterChangedEventArgs) Handles dgPruefbuchZDaten.AfterRowFilterChanged
+    Private Sub dgPruefbuchZDaten_AfterRowFilterChanged(sender As Object, e As Infragistics.Win.UltraWinGrid.AfterRowFilterChangedEventArgs) Handles dgPruefbuchZDaten.AfterRowFilterChanged
         'Selection Clear
         MakePruefbuchZDatenSelectionClear()
         'Label Anzahl
