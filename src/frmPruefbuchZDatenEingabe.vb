@@ -529,9 +529,9 @@ Public Class frmPruefbuchZDatenEingabe
     ''' such member exists.
     ''' </summary>
     Public Overridable Function FindControl(ByVal Name As String) As Control
-        Dim Property_Renamed As System.Reflection.PropertyInfo = Me.GetType().GetProperty(Name, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Public)
-        If Not Property_Renamed Is Nothing Then
-            Dim Ctrl As Object = Property_Renamed.GetValue(Me, Nothing)
+        Dim pInfo As System.Reflection.PropertyInfo = Me.GetType().GetProperty(Name, System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Public)
+        If Not pInfo Is Nothing Then
+            Dim Ctrl As Object = pInfo.GetValue(Me, Nothing)
             If TypeOf Ctrl Is System.Windows.Forms.Control Then Return CType(Ctrl, System.Windows.Forms.Control)
         End If
         Return Nothing
