@@ -187,7 +187,7 @@ Public Class frmPruefbuchZListe
 
             For c As Long = 0 To dgPruefbuchZ.Rows.Count - 1
                 row = dgPruefbuchZ.Rows(CInt(c))
-                If CStr(row.Cells("IDPruefbuchZ").Value.ToString) = strID Then
+                If row.Cells("IDPruefbuchZ").Value.ToString = strID Then
                     dgPruefbuchZ.ActiveRow = row
                     dgPruefbuchZ.Selected.Rows.Add(row)
                     dgPruefbuchZ.ActiveRowScrollRegion.ScrollRowIntoView(row)
