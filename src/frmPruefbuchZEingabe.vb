@@ -1265,7 +1265,7 @@ Public Class frmPruefbuchZEingabe
     Private Sub frmPruefbuchZEingabe_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If MainUltraToolbarsManager.Tools("frmProjektEingabeMnuProjektSpeichern").SharedProps.Enabled = True Then
             If (MsgBox("Sie haben Änderungen an dem Datensatz vorgenommen, wollen Sie diese speichern?" _
-                   , 36) = MsgBoxResult.Yes) Then
+                   , MsgBoxStyle.YesNo Or MsgBoxStyle.Question) = MsgBoxResult.Yes) Then
 
                 e.Cancel = True
 
