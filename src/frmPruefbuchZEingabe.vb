@@ -78,9 +78,7 @@ Public Class frmPruefbuchZEingabe
 
     Private Sub MainUltraToolbarsManager_ToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles MainUltraToolbarsManager.ToolClick
 
-        Dim strTool As String = e.Tool.Key
-
-        Select Case strTool
+        Select Case e.Tool.Key
 
             ' The save button is disabled before Close so FormClosing does not ask to save again.
             ' bolAktGeaendert lets FormClosing refresh the list form.
@@ -1232,8 +1230,7 @@ Public Class frmPruefbuchZEingabe
         Try
             Dim StartTab As Infragistics.Win.UltraWinToolbars.RibbonTab = Nothing
             Dim SelectTab As Infragistics.Win.UltraWinToolbars.RibbonTab = Nothing
-            Dim strSelectTab As String = "PruefbuchZusatzBearbeiten"
-            StartTab = MainUltraToolbarsManager.Ribbon.Tabs(strSelectTab)
+            StartTab = MainUltraToolbarsManager.Ribbon.Tabs("PruefbuchZusatzBearbeiten")
 
             SelectTab = StartTab.AttachedParentTab
             If Not IsNothing(SelectTab) Then
