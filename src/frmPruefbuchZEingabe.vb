@@ -78,9 +78,7 @@ Public Class frmPruefbuchZEingabe
 
     Private Sub MainUltraToolbarsManager_ToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles MainUltraToolbarsManager.ToolClick
 
-        Dim strTool As String = e.Tool.Key
-
-        Select Case strTool
+        Select Case e.Tool.Key
 
             ' The save button is disabled before Close so FormClosing does not ask to save again.
             ' bolAktGeaendert lets FormClosing refresh the list form.
@@ -1232,8 +1230,7 @@ Public Class frmPruefbuchZEingabe
         Try
             Dim StartTab As Infragistics.Win.UltraWinToolbars.RibbonTab = Nothing
             Dim SelectTab As Infragistics.Win.UltraWinToolbars.RibbonTab = Nothing
-            Dim strSelectTab As String = "PruefbuchZusatzBearbeiten"
-            StartTab = MainUltraToolbarsManager.Ribbon.Tabs(strSelectTab)
+            StartTab = MainUltraToolbarsManager.Ribbon.Tabs("PruefbuchZusatzBearbeiten")
 
             SelectTab = StartTab.AttachedParentTab
             If Not IsNothing(SelectTab) Then
@@ -1265,7 +1262,7 @@ Public Class frmPruefbuchZEingabe
     Private Sub frmPruefbuchZEingabe_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If MainUltraToolbarsManager.Tools("frmProjektEingabeMnuProjektSpeichern").SharedProps.Enabled = True Then
             If (MsgBox("Sie haben Änderungen an dem Datensatz vorgenommen, wollen Sie diese speichern?" _
-                   , 36) = MsgBoxResult.Yes) Then
+                   , MsgBoxStyle.YesNo Or MsgBoxStyle.Question) = MsgBoxResult.Yes) Then
 
                 e.Cancel = True
 
@@ -1396,7 +1393,7 @@ Public Class frmPruefbuchZEingabe
         End If
     End Sub
 
-    Private Sub frmPersonenEingabe_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
+    Private Sub frmPruefbuchZEingabe_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
 
     End Sub
 
@@ -1404,7 +1401,7 @@ Public Class frmPruefbuchZEingabe
         openPruefbuchZDaten(e.Row.Cells("IDPruefbuchZDaten").Text)
     End Sub
 
-    Private Sub dgProjektDaten_AfterRowFilterChanged(sender As Object, e As Infragistics.Win.UltraWinGrid.AfterRowFilterChangedEventArgs) Handles dgPruefbuchZDaten.AfterRowFilterChanged
+    Private Sub dgPruefbuchZDaten_AfterRowFilterChanged(sender As Object, e As Infragistics.Win.UltraWinGrid.AfterRowFilterChangedEventArgs) Handles dgPruefbuchZDaten.AfterRowFilterChanged
         'Selection Clear
         MakePruefbuchZDatenSelectionClear()
         'Label Anzahl
