@@ -533,7 +533,7 @@ Module modDaten
     ''' </summary>
     Public Sub ProxyDatenlesen()
 
-        Dim daAthleten As OleDbDataAdapter
+        Dim daDaten As OleDbDataAdapter
         Dim strSQL As String
 
         myConn = New OleDbConnection(strConnectionRead)
@@ -568,14 +568,14 @@ Module modDaten
         Dim myCommand As New OleDbCommand(strSQL, myConn)
 
         Try
-            daAthleten = New OleDbDataAdapter(myCommand)
-            daAthleten.Fill(dtProxy)
-            daAthleten.Dispose()
+            daDaten = New OleDbDataAdapter(myCommand)
+            daDaten.Fill(dtProxy)
+            daDaten.Dispose()
             myCommand.Dispose()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "RENBEDOR Prüfbuch")
         Finally
-            daAthleten.Dispose()
+            daDaten.Dispose()
             myCommand.Dispose()
         End Try
 
@@ -619,7 +619,7 @@ Module modDaten
         Dim myCommand As OleDbCommand
         Dim strSQL As String
         Dim strInhalt As String
-        Dim daAthleten As OleDbDataAdapter
+        Dim daDaten As OleDbDataAdapter
 
         'Connection aufbauen
         If bolStart = False Then
@@ -651,15 +651,15 @@ Module modDaten
 
         Try
             'Übeltragung zum DataTable
-            daAthleten = New OleDbDataAdapter(myCommand)
-            daAthleten.Fill(dtLokal)
+            daDaten = New OleDbDataAdapter(myCommand)
+            daDaten.Fill(dtLokal)
 
-            daAthleten.Dispose()
+            daDaten.Dispose()
             myCommand.Dispose()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "RENBEDOR Prüfbuch")
         Finally
-            daAthleten.Dispose()
+            daDaten.Dispose()
             myCommand.Dispose()
         End Try
 
