@@ -289,7 +289,7 @@ Public Class frmHaupt
 
 
             ' Wenn der DBPfad belegt ist testen auf Schreibrechte auf den Daten-Ordner und auf die Datenbank RENBEDORPruef6.fgd
-            If CStr(strSYSDBPfad) = "" Then
+            If strSYSDBPfad = "" Then
             Else
                 ' The check is skipped when strSYSDBPfad is empty. Otherwise both the folder and
                 ' the database file need FullControl or Write, and failing either one is enough to
