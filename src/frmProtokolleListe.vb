@@ -253,17 +253,17 @@ Public Class frmProtokolleListe
     End Sub
 
     Public Sub PushRibbonGroup()
-        Dim rbtContact As RibbonTab
+        Dim rbtParent As RibbonTab
 
         Try
             ' The key matches the ribbon tab set up in the designer. When this tab is attached to
             ' a parent ribbon tab, that parent tab is selected. Otherwise nothing happens, and any
             ' error is ignored.
             Dim rbtProtokolleListe As RibbonTab = Me.MainUltraToolbarsManager.Ribbon.Tabs("ProtokolleListe")
-            rbtContact = rbtProtokolleListe.AttachedParentTab
+            rbtParent = rbtProtokolleListe.AttachedParentTab
 
-            If Not IsNothing(rbtContact) Then
-                rbtContact.Ribbon.SelectedTab = rbtContact
+            If Not IsNothing(rbtParent) Then
+                rbtParent.Ribbon.SelectedTab = rbtParent
             End If
         Catch ex As Exception
 
