@@ -45,13 +45,13 @@ Public Class frmProtokollUpdate
 
     End Sub
 
-    Private Sub frmReaderUpdate_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Activated
+    Private Sub frmProtokollUpdate_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Activated
     End Sub
 
     Private Sub timStart_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles timStart.Tick
     End Sub
 
-    Private Sub frmReaderUpdate_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmProtokollUpdate_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ReaderVersionDatenlesen()
 
@@ -60,7 +60,7 @@ Public Class frmProtokollUpdate
     ''' <summary>
     ''' Closing the form in any way also asks a running worker to stop.
     ''' </summary>
-    Private Sub frmReaderUpdate_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub frmProtokollUpdate_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         If BackgroundWorker1.IsBusy Then
             'Hintergrundaufgabe abbrechen
             BackgroundWorker1.CancelAsync()

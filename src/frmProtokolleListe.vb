@@ -328,7 +328,7 @@ Public Class frmProtokolleListe
         End If
     End Sub
 
-    Private Sub frmPersonenEingabe_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
+    Private Sub frmProtokolleListe_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
 
     End Sub
 
