@@ -203,13 +203,13 @@ Public Class ProjekteTests
         Next
         f.Dispose()
 
-        Dim Anzeigen = Function(strArbeitsplatz As String)
-                           LormeRex.strSYSArbeitsplatz = strArbeitsplatz
-                           LormeRex.PrintTabelleConfigDatenlesen()
-                           Return LormeRex.dsPrintTabelleConfig.Tables("tabPrintConfig").Select("bolAnzeigen = False").Select(Function(r) CStr(r("strKey"))).ToArray()
-                       End Function
-        Assert.Equal({"Pruefart"}, Anzeigen("PC\tester"))
-        Assert.Empty(Anzeigen("PC\andere"))
+        Dim Ausgeblendet = Function(strArbeitsplatz As String)
+                               LormeRex.strSYSArbeitsplatz = strArbeitsplatz
+                               LormeRex.PrintTabelleConfigDatenlesen()
+                               Return LormeRex.dsPrintTabelleConfig.Tables("tabPrintConfig").Select("bolAnzeigen = False").Select(Function(r) CStr(r("strKey"))).ToArray()
+                           End Function
+        Assert.Equal({"Pruefart"}, Ausgeblendet("PC\tester"))
+        Assert.Empty(Ausgeblendet("PC\andere"))
         Assert.Equal(1, db.Query(False, "SELECT * FROM staLizenzenNews WHERE Bezeichnung='PrintTabelleConfig'").Rows.Count)
     End Sub
 
