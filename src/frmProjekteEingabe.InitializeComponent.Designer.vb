@@ -1,5 +1,4 @@
 Partial Class frmProjekteEingabe
-    Inherits System.Windows.Forms.Form
 
     'Hinweis: Die folgende Prozedur ist für den Windows Form-Designer erforderlich.
     'Das Bearbeiten ist mit dem Windows Form-Designer möglich.  

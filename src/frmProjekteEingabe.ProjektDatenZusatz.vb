@@ -10,7 +10,6 @@ Imports System.Xml
 
 Partial Public Class frmProjekteEingabe
 
-
 #Region "Procedures"
 
 

@@ -5,7 +5,6 @@ Imports System.Reflection
 
 Partial Public Class frmProjekteEingabe
 
-
     ''' <summary>
     ''' bolAufbau is True while the form fills its controls. Changes made during loading are
     ''' therefore not marked red and do not enable saving.

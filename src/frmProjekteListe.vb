@@ -564,7 +564,7 @@ Public Class frmProjekteListe
 
     ' Only Enter (13) reloads the list. Entering text while "all" is checked unchecks it without a
     ' second reload.
-    If Asc(e.KeyChar) = Keys.Enter Then
+    If Asc(e.KeyChar) = 13 Then
       If Not sender.text = "" Then
         If chkAlleDaten.Checked Then
           bolAufbau = True

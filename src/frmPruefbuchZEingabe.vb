@@ -1256,8 +1256,8 @@ Public Class frmPruefbuchZEingabe
     End Sub
 
     ''' <summary>
-    ''' An enabled save button means unsaved changes. Answering Yes (36 = 4 for Yes/No + 32 for the
-    ''' question icon) cancels closing so the user can save; No closes and discards them.
+    ''' An enabled save button means unsaved changes. Answering Yes cancels closing so the user
+    ''' can save; No closes and discards them.
     ''' </summary>
     Private Sub frmPruefbuchZEingabe_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If MainUltraToolbarsManager.Tools("frmProjektEingabeMnuProjektSpeichern").SharedProps.Enabled = True Then
